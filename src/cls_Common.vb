@@ -460,13 +460,10 @@ Public Class cls_Common
             .AdvancedCellBorderStyle.Left = DataGridViewAdvancedCellBorderStyle.None
             .AdvancedCellBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.None
             ' Columns 2 to 5 are hidden data columns holding path, size, width and height;
-            ' column 0 is the check box and column 1 the image.
+            ' column 0 is the check box and column 1 the image. Hiding them is enough: Mono
+            ' refuses a width under the column's minimum.
             .Columns(0).Width = 24
             .Columns(1).Width = 114
-            .Columns(2).Width = 0
-            .Columns(3).Width = 0
-            .Columns(4).Width = 0
-            .Columns(5).Width = 0
             .Columns(2).Visible = False
             .Columns(3).Visible = False
             .Columns(4).Visible = False

@@ -260,16 +260,19 @@ Rename_Exit:
                 j += 1
                 preReadDate = readDate
 
-                ' The counter counts only checked rows. The extension is cls_Common.str_Extension,
-                ' which this method does not set.
+                ' The counter counts only checked rows. After the sort, row i is read for both the
+                ' source file and its extension.
+                cls_Common.str_Extension = IO.Path.GetExtension(.dgv_Thumbnail(2, i).Value)
                 newFileName = Format(.dgv_Thumbnail(6, i).Value, "yyyy-MM-dd") _
                             & "_" & Format(j, "000") & cls_Common.str_Extension
-                prc_Store_aryFileName()
-                System.IO.File.Copy(ary_FileName(i),
+                System.IO.File.Copy(.dgv_Thumbnail(2, i).Value,
                             cls_Common.str_SubFolder & "\" & newFileName, True)
 
                 int_Rename_Cnt += 1
             Next i
+
+            ' The thumbnails go back to file name order, the order of dgv_FileInfo.
+            .dgv_Thumbnail.Sort(.dgv_Thumbnail.Columns(2), System.ComponentModel.ListSortDirection.Ascending)
 
             '処理結果を表示
             If int_Rename_Cnt = 0 Then

@@ -722,6 +722,11 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub prc_05_dgv_FileInfo_Sort()
+        ' The table itself is put in file name order too, because other code addresses its rows
+        ' by the grid's row index.
+        dTbl_FileInfo.DefaultView.Sort = "FileName ASC"
+        dTbl_FileInfo = dTbl_FileInfo.DefaultView.ToTable()
+        frm_Main.dgv_FileInfo.DataSource = dTbl_FileInfo
         frm_Main.dgv_FileInfo.Sort(frm_Main.dgv_FileInfo.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         For ii = 0 To dTbl_FileInfo.Rows.Count - 1
             dTbl_FileInfo.Rows(ii).Item(30) = ii

@@ -1,0 +1,115 @@
+Imports System.Reflection
+Imports System.Threading
+Imports DigiCamPartner2.My
+
+''' <summary>
+''' Runs DCP2's windows on one UI thread, in a private home folder (registry, Documents, Desktop),
+''' and answers its dialogs as a user would: message boxes take the queued answers (No or OK when
+''' none is queued), the folder dialog takes the preset folder, and a form with a registered
+''' action gets it once it is shown.
+''' </summary>
+Friend Module Ui
+    Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "dcp2-test-" & Guid.NewGuid().ToString("N"))
+    ''' <summary>Texts of the message boxes shown, oldest first.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Private ReadOnly formActions As New Dictionary(Of Type, Action(Of Form))
+    Private uiThread As Thread
+    Private invoker As Control
+
+    ''' <summary>The UI thread's default instances (My.Forms is kept per thread).</summary>
+    Public ReadOnly Property Forms As MyProject.MyForms
+        Get
+            Return Run(Function() MyProject.Forms)
+        End Get
+    End Property
+
+    Public ReadOnly Property Main As frm_Main
+        Get
+            Return Run(Function() MyProject.Forms.frm_Main)
+        End Get
+    End Property
+
+    Private Sub EnsureThread()
+        If uiThread IsNot Nothing Then Exit Sub
+        Directory.CreateDirectory(Home)
+        Environment.SetEnvironmentVariable("HOME", Home)
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  invoker = New Control()
+                                  invoker.CreateControl()
+                                  Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+                                  AddHandler timer.Tick, AddressOf AnswerDialogs
+                                  timer.Start()
+                                  ready.Set()
+                                  System.Windows.Forms.Application.Run()
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and waits for it, dialogs answered on the way.</summary>
+    Public Sub Run(action As Action)
+        EnsureThread()
+        invoker.Invoke(action)
+    End Sub
+
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        EnsureThread()
+        Return CType(invoker.Invoke(f), T)
+    End Function
+
+    ''' <summary>A user's click on a button of a shown window.</summary>
+    Public Sub Click(button As Button)
+        Run(Sub() button.PerformClick())
+    End Sub
+
+    Public Sub WhenShown(Of TForm As Form)(action As Action(Of TForm))
+        formActions(GetType(TForm)) = Sub(f) action(CType(f, TForm))
+    End Sub
+
+    ''' <summary>
+    ''' Starts DCP2 as it starts itself: new default instances, then the main window is shown.
+    ''' </summary>
+    Public Sub Start(Optional freshRegistry As Boolean = False)
+        Run(Sub()
+                For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+                    f.Close()
+                Next
+                For Each p In GetType(MyProject.MyForms).GetProperties()
+                    p.SetValue(MyProject.Forms, Nothing)
+                Next
+                If freshRegistry Then Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\JaltazoDcp2", False)
+                Messages.Clear()
+                Answers.Clear()
+                formActions.Clear()
+                MyProject.Forms.frm_Main.Show()
+            End Sub)
+    End Sub
+
+    Public Sub [Stop]()
+        Run(Sub() MyProject.Forms.frm_Main.Close())
+    End Sub
+
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Equals(f.Tag, "answered") Then Continue For
+            Dim name As String = f.GetType().FullName
+            If name = "System.Windows.Forms.MessageBox+MessageBoxForm" Then
+                f.Tag = "answered"
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                Dim buttons = CType(f.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
+                Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), If(buttons.Any(Function(b) b.DialogResult = DialogResult.No), DialogResult.No, DialogResult.OK))
+                f.DialogResult = answer
+            ElseIf name = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                f.Tag = "answered"
+                f.DialogResult = DialogResult.OK
+            ElseIf formActions.ContainsKey(f.GetType()) Then
+                f.Tag = "answered"
+                formActions(f.GetType())(f)
+            End If
+        Next
+    End Sub
+End Module
