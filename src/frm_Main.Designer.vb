@@ -878,8 +878,9 @@ Partial Class frm_Main
         'lbl_Msg_Top
         '
         Me.lbl_Msg_Top.Location = New System.Drawing.Point(234, 13)
-        Me.lbl_Msg_Top.AutoSize = True
+        Me.lbl_Msg_Top.Size = New System.Drawing.Size(206, 20)
         Me.lbl_Msg_Top.Text = "lbl_Msg_Top"
+        Me.lbl_Msg_Top.AutoEllipsis = True
         Me.lbl_Msg_Top.Name = "lbl_Msg_Top"
         Me.lbl_Msg_Top.TabIndex = 2
         '

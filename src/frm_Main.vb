@@ -55,6 +55,8 @@ Public Class frm_Main
         cls_Common.prc_Create_Shortcut()
         cls_Rename.prc_Set_TimeStamp_CombBox()
         cls_Common.prc_Adjust_Controls_Location()
+        ' Under Mono the first message line stays hidden behind the status strip otherwise.
+        lbl_Msg_Bottom_1.BringToFront()
 
         '   前回のフォルダーを開く（試用期限を超過している場合は開かない）
         If frm_Settings.str_Start_Folder = "Auto" AndAlso Not is_Trial_Over Then
@@ -82,7 +84,10 @@ Public Class frm_Main
     ''' ファイルを読み込んでメモリー上の画像にする（ファイルはロックしない）
     ''' </summary>
     Public Function fnc_Get_Image_from_File(prm_FileName As String) As Image
-        Return Image.FromStream(New MemoryStream(File.ReadAllBytes(prm_FileName)))
+        ' A copy is returned: libgdiplus cannot turn a decoded JPEG once it has been drawn.
+        Using myImage As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(prm_FileName)))
+            Return New Bitmap(myImage)
+        End Using
     End Function
 
     ''' <summary>
@@ -263,6 +268,7 @@ Public Class frm_Main
     Private Sub btn_Rotate_Fix_Click(sender As Object, e As EventArgs) Handles btn_Rotate_Fix.Click
         cls_Common.prc_Rotate_Overwrite_File()
         cls_Common.int_Rotate_Angle = 0
+        workBitmap = fnc_Get_Image_from_File(CStr(dgv_Thumbnail(2, int_Selected_Row).Value))
         pct_Enlarge.BackgroundImage = workBitmap
         dgv_Thumbnail(1, int_Selected_Row).Value = fnc_Create_Thumbnail(workBitmap)
         cls_dTbl_FileInfo.prc_FileInfo_bin_Serialize(str_Alternative_Folder & "\FileInf2.bin")

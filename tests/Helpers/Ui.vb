@@ -14,8 +14,11 @@ Friend Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private ReadOnly formActions As New Dictionary(Of Type, Action(Of Form))
+    ''' <summary>Windows answered and still open (a dialog window may be shown again later).</summary>
+    Private ReadOnly answered As New HashSet(Of Form)
     Private uiThread As Thread
-    Private invoker As Control
+    ''' <summary>Actions for the UI thread; its timer takes them one at a time.</summary>
+    Private ReadOnly pending As New Concurrent.ConcurrentQueue(Of Action)
 
     ''' <summary>The UI thread's default instances (My.Forms is kept per thread).</summary>
     Public ReadOnly Property Forms As MyProject.MyForms
@@ -36,11 +39,14 @@ Friend Module Ui
         Environment.SetEnvironmentVariable("HOME", Home)
         Dim ready As New ManualResetEvent(False)
         uiThread = New Thread(Sub()
-                                  invoker = New Control()
-                                  invoker.CreateControl()
-                                  Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-                                  AddHandler timer.Tick, AddressOf AnswerDialogs
-                                  timer.Start()
+                                  ' A timer does not tick while its own handler runs, so dialogs opened
+                                  ' by an action are answered by a second one.
+                                  Dim actionTimer As New Windows.Forms.Timer With {.Interval = 50}
+                                  AddHandler actionTimer.Tick, AddressOf RunPending
+                                  actionTimer.Start()
+                                  Dim dialogTimer As New Windows.Forms.Timer With {.Interval = 100}
+                                  AddHandler dialogTimer.Tick, AddressOf AnswerDialogs
+                                  dialogTimer.Start()
                                   ready.Set()
                                   System.Windows.Forms.Application.Run()
                               End Sub)
@@ -50,16 +56,41 @@ Friend Module Ui
         ready.WaitOne()
     End Sub
 
-    ''' <summary>Runs the action on the UI thread and waits for it, dialogs answered on the way.</summary>
+    ''' <summary>
+    ''' Runs the action on the UI thread and waits for it, dialogs answered on the way. (Mono's
+    ''' Control.Invoke stalls once the invoked code calls Application.DoEvents.)
+    ''' </summary>
     Public Sub Run(action As Action)
         EnsureThread()
-        invoker.Invoke(action)
+        If Thread.CurrentThread Is uiThread Then
+            action()
+            Exit Sub
+        End If
+        Dim done As New ManualResetEventSlim(False)
+        Dim failure As Exception = Nothing
+        pending.Enqueue(Sub()
+                            Try
+                                action()
+                            Catch ex As Exception
+                                failure = ex
+                            Finally
+                                done.Set()
+                            End Try
+                        End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("the UI thread did not finish")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
     Public Function Run(Of T)(f As Func(Of T)) As T
-        EnsureThread()
-        Return CType(invoker.Invoke(f), T)
+        Dim result As T
+        Run(Sub() result = f())
+        Return result
     End Function
+
+    Private Sub RunPending(sender As Object, e As EventArgs)
+        Dim action As Action = Nothing
+        If pending.TryDequeue(action) Then action()
+    End Sub
 
     ''' <summary>A user's click on a button of a shown window.</summary>
     Public Sub Click(button As Button)
@@ -94,21 +125,21 @@ Friend Module Ui
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
-        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible OrElse Equals(f.Tag, "answered") Then Continue For
+        Dim open = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
+        answered.RemoveWhere(Function(f) Not open.Contains(f) OrElse Not f.Visible)
+        For Each f In open
+            If Not f.Visible OrElse Not answered.Add(f) Then Continue For
             Dim name As String = f.GetType().FullName
             If name = "System.Windows.Forms.MessageBox+MessageBoxForm" Then
-                f.Tag = "answered"
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
                 Dim buttons = CType(f.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
                 Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), If(buttons.Any(Function(b) b.DialogResult = DialogResult.No), DialogResult.No, DialogResult.OK))
                 f.DialogResult = answer
             ElseIf name = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                f.Tag = "answered"
                 f.DialogResult = DialogResult.OK
             ElseIf formActions.ContainsKey(f.GetType()) Then
-                f.Tag = "answered"
-                formActions(f.GetType())(f)
+                Dim action = formActions(f.GetType())
+                f.BeginInvoke(Sub() action(f))
             End If
         Next
     End Sub
