@@ -2,46 +2,29 @@ Imports Microsoft.Win32
 
 ''' <summary>Main window: choose a folder, view, rotate, delete, check all, map, start folder.</summary>
 Public Class ViewTests
-    Private Shared Sub OpenFolder(folder As String)
-        Ui.Run(Sub() Ui.Main.str_Selected_Folder = folder)
-        Ui.Click(Ui.Main.btn_Select_Folder)
-    End Sub
-
-    Private Shared Sub SelectRow(row As Integer)
-        Ui.Run(Sub() Ui.Main.dgv_Thumbnail.CurrentCell = Ui.Main.dgv_Thumbnail(1, row))
-    End Sub
-
-    Private Shared Function Cell(grid As DataGridView, col As Integer, row As Integer) As Object
-        Return Ui.Run(Function() grid(col, row).Value)
-    End Function
-
-    Private Shared Function Paths() As List(Of String)
-        Return Ui.Run(Function() Ui.Main.dgv_Thumbnail.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(2).Value))).ToList())
-    End Function
-
     <Fact>
     Public Sub ChoosingAFolder_ShowsItsPicturesInNameOrder_WithTheirDetails()
         Ui.Start()
         Dim folder As String = Pictures.SampleFolder()
-        OpenFolder(folder)
+        Ui.OpenFolder(folder)
 
-        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Paths())
+        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Ui.Paths())
         Dim main = Ui.Main
-        Assert.Equal("c.jpg", Path.GetFileName(CStr(Cell(main.dgv_FileInfo, 0, 2))))
+        Assert.Equal("c.jpg", Path.GetFileName(CStr(Ui.Cell(main.dgv_FileInfo, 0, 2))))
         Assert.Equal("4 個の画像を表示しています。", main.lbl_Msg_Bottom_1.Text)
         Using key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoDcp2")
             Assert.Equal(folder, key.GetValue("Selected_Folder"))
         End Using
 
-        SelectRow(2)
-        Assert.Equal("c.jpg", Cell(main.dgv_View, 1, 0))
-        Assert.Equal("48 x 64", Cell(main.dgv_View, 1, 3))
-        Assert.Equal("DCP Camera", Cell(main.dgv_View, 1, 4))
-        Assert.Equal("1/125 - F2.8", Cell(main.dgv_View, 1, 7))
-        Assert.Equal("50.0mm（75mm）", Cell(main.dgv_View, 1, 8))
-        Assert.Equal("マニュアル", Cell(main.dgv_View, 1, 9))
-        Assert.Equal("自動", Cell(main.dgv_View, 1, 11))
-        Assert.Equal("[6] 右 90°", Cell(main.dgv_View, 1, 14))
+        Ui.SelectRow(2)
+        Assert.Equal("c.jpg", Ui.Cell(main.dgv_View, 1, 0))
+        Assert.Equal("48 x 64", Ui.Cell(main.dgv_View, 1, 3))
+        Assert.Equal("DCP Camera", Ui.Cell(main.dgv_View, 1, 4))
+        Assert.Equal("1/125 - F2.8", Ui.Cell(main.dgv_View, 1, 7))
+        Assert.Equal("50.0mm（75mm）", Ui.Cell(main.dgv_View, 1, 8))
+        Assert.Equal("マニュアル", Ui.Cell(main.dgv_View, 1, 9))
+        Assert.Equal("自動", Ui.Cell(main.dgv_View, 1, 11))
+        Assert.Equal("[6] 右 90°", Ui.Cell(main.dgv_View, 1, 14))
         Assert.False(main.btn_GoogleMap.Visible)
     End Sub
 
@@ -52,11 +35,11 @@ Public Class ViewTests
         Ui.Start()
         Dim folder As String = Pictures.NewFolder()
         Pictures.WriteJpeg(Path.Combine(folder, "gps.jpg"), 64, 48, Pictures.CameraTags(), Pictures.GpsTags(latRef, lonRef))
-        OpenFolder(folder)
+        Ui.OpenFolder(folder)
 
         Dim main = Ui.Main
-        Assert.Equal(latText, Cell(main.dgv_View, 1, 12))
-        Assert.Equal(lonText, Cell(main.dgv_View, 1, 13))
+        Assert.Equal(latText, Ui.Cell(main.dgv_View, 1, 12))
+        Assert.Equal(lonText, Ui.Cell(main.dgv_View, 1, 13))
         Assert.True(main.btn_GoogleMap.Visible)
         Ui.Click(main.btn_GoogleMap)
         Dim browser = Ui.Forms.frm_WebBrowser
@@ -68,7 +51,7 @@ Public Class ViewTests
     Public Sub TurningAPicture_UndoesItsNetTurn_AndAFixedTurnSurvivesAReopen()
         Ui.Start()
         Dim folder As String = Pictures.SampleFolder()
-        OpenFolder(folder)
+        Ui.OpenFolder(folder)
         Dim main = Ui.Main
         ' Right, right, left: a net quarter turn right, undone by one quarter turn left.
         For Each index In {0, 0, 1}
@@ -85,21 +68,21 @@ Public Class ViewTests
         Using saved As New Bitmap(Path.Combine(folder, "a.jpg"))
             Assert.Equal(New Size(48, 64), saved.Size)
         End Using
-        Assert.Equal({48, 64}, {CInt(Cell(main.dgv_Thumbnail, 4, 0)), CInt(Cell(main.dgv_Thumbnail, 5, 0))})
-        Assert.Equal("48 x 64", Cell(main.dgv_View, 1, 3))
+        Assert.Equal({48, 64}, {CInt(Ui.Cell(main.dgv_Thumbnail, 4, 0)), CInt(Ui.Cell(main.dgv_Thumbnail, 5, 0))})
+        Assert.Equal("48 x 64", Ui.Cell(main.dgv_View, 1, 3))
 
-        OpenFolder(folder)
-        SelectRow(0)
-        Assert.Equal("48 x 64", Cell(main.dgv_View, 1, 3))
+        Ui.OpenFolder(folder)
+        Ui.SelectRow(0)
+        Assert.Equal("48 x 64", Ui.Cell(main.dgv_View, 1, 3))
     End Sub
 
     <Fact>
     Public Sub DeletingAPicture_RemovesItFromDiskListAndCache_AndANewFileIsFoundOnReopen()
         Ui.Start()
         Dim folder As String = Pictures.SampleFolder()
-        OpenFolder(folder)
+        Ui.OpenFolder(folder)
         Dim main = Ui.Main
-        SelectRow(1)
+        Ui.SelectRow(1)
         Ui.Click(main.btn_Picture_Delete)
         Assert.True(File.Exists(Path.Combine(folder, "b.jpg")))
 
@@ -107,29 +90,29 @@ Public Class ViewTests
         Ui.Click(main.btn_Picture_Delete)
         Assert.Contains("この画像ファイルを削除しますか？", Ui.Messages.Last())
         Assert.False(File.Exists(Path.Combine(folder, "b.jpg")))
-        Assert.Equal({"a.jpg", "c.jpg", "d.png"}, Paths())
+        Assert.Equal({"a.jpg", "c.jpg", "d.png"}, Ui.Paths())
         Assert.Equal(3, Ui.Run(Function() main.dgv_FileInfo.RowCount))
         Assert.DoesNotContain("b.jpg", File.ReadAllText(Path.Combine(folder, "FileInf2.bin")))
 
         Pictures.WriteJpeg(Path.Combine(folder, "b2.jpg"), 32, 32)
-        OpenFolder(folder)
-        Assert.Equal({"a.jpg", "b2.jpg", "c.jpg", "d.png"}, Paths())
+        Ui.OpenFolder(folder)
+        Assert.Equal({"a.jpg", "b2.jpg", "c.jpg", "d.png"}, Ui.Paths())
         Assert.Contains("b2.jpg", File.ReadAllText(Path.Combine(folder, "FileInf2.bin")))
     End Sub
 
     <Fact>
     Public Sub CheckAllAndUncheckAll_SetEveryThumbnail_AndCountThem()
         Ui.Start()
-        OpenFolder(Pictures.SampleFolder())
+        Ui.OpenFolder(Pictures.SampleFolder())
         Dim main = Ui.Main
         Ui.Run(Sub() main.tab_Main.SelectedTab = main.tab_Resize)
         Assert.True(main.btn_Check_ALL.Visible)
 
         Ui.Click(main.btn_UnCheck_All)
-        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.False(CBool(Cell(main.dgv_Thumbnail, 0, i))))
+        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.False(CBool(Ui.Cell(main.dgv_Thumbnail, 0, i))))
         Assert.Equal("0 個の画像にチェックが付いています。", main.lbl_Msg_Bottom_1.Text)
         Ui.Click(main.btn_Check_ALL)
-        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.True(CBool(Cell(main.dgv_Thumbnail, 0, i))))
+        Assert.All(Enumerable.Range(0, 4), Sub(i) Assert.True(CBool(Ui.Cell(main.dgv_Thumbnail, 0, i))))
         Assert.Equal("4 個の画像にチェックが付いています。", main.lbl_Msg_Bottom_1.Text)
     End Sub
 
@@ -142,13 +125,13 @@ Public Class ViewTests
             key.SetValue("Selected_Folder", folder)
         End Using
         Ui.Start()
-        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Paths())
+        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Ui.Paths())
 
         Using key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoDcp2", True)
             key.SetValue("Selected_Folder", folder & "-gone")
         End Using
         Ui.Start()
-        Assert.Empty(Paths())
+        Assert.Empty(Ui.Paths())
         Using key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoDcp2")
             Assert.Equal("Manual", key.GetValue("Start_Folder"))
             Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), key.GetValue("Selected_Folder"))

@@ -39,11 +39,20 @@ Friend Module Pictures
         Return New List(Of Tag) From {Ascii(1, latRef), Rational(2, 35, 1, 40, 1, 30, 1), Ascii(3, lonRef), Rational(4, 139, 1, 45, 1, 15, 1)}
     End Function
 
-    Public Sub WriteJpeg(fileName As String, width As Integer, height As Integer, Optional tags As List(Of Tag) = Nothing, Optional gps As List(Of Tag) = Nothing)
+    ''' <summary>A JPEG, plain (an orange block on blue) or of random pixels, which compress badly.</summary>
+    Public Sub WriteJpeg(fileName As String, width As Integer, height As Integer, Optional tags As List(Of Tag) = Nothing, Optional gps As List(Of Tag) = Nothing, Optional noise As Boolean = False)
         Dim jpeg As Byte()
         Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp), ms As New MemoryStream()
             g.Clear(Color.SteelBlue)
             g.FillRectangle(Brushes.Orange, 0, 0, width \ 2, height \ 3)
+            If noise Then
+                Dim random As New Random(width)
+                For y As Integer = 0 To height - 1
+                    For x As Integer = 0 To width - 1
+                        bmp.SetPixel(x, y, Color.FromArgb(random.Next(256), random.Next(256), random.Next(256)))
+                    Next
+                Next
+            End If
             bmp.Save(ms, ImageFormat.Jpeg)
             jpeg = ms.ToArray()
         End Using

@@ -120,8 +120,27 @@ Friend Module Ui
             End Sub)
     End Sub
 
-    Public Sub [Stop]()
-        Run(Sub() MyProject.Forms.frm_Main.Close())
+    ''' <summary>Chooses the folder with the main window's folder button.</summary>
+    Public Sub OpenFolder(folder As String)
+        Run(Sub() MyProject.Forms.frm_Main.str_Selected_Folder = folder)
+        Click(Main.btn_Select_Folder)
+    End Sub
+
+    Public Sub SelectRow(row As Integer)
+        Run(Sub() MyProject.Forms.frm_Main.dgv_Thumbnail.CurrentCell = MyProject.Forms.frm_Main.dgv_Thumbnail(1, row))
+    End Sub
+
+    Public Function Cell(grid As DataGridView, col As Integer, row As Integer) As Object
+        Return Run(Function() grid(col, row).Value)
+    End Function
+
+    ''' <summary>The file names of the thumbnails, top to bottom.</summary>
+    Public Function Paths() As List(Of String)
+        Return Run(Function() MyProject.Forms.frm_Main.dgv_Thumbnail.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Path.GetFileName(CStr(r.Cells(2).Value))).ToList())
+    End Function
+
+    Public Sub SelectTab(page As TabPage)
+        Run(Sub() MyProject.Forms.frm_Main.tab_Main.SelectedTab = page)
     End Sub
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
