@@ -6,7 +6,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstStart_WritesDefaults_StartsTrial_AndRestoresWindow()
-        Ui.Start(freshRegistry:=True)
+        Ui.Start()
         Using key = Registry.CurrentUser.OpenSubKey(SubKey)
             Assert.Equal("Manual", key.GetValue("Start_Folder"))
             Assert.Equal("Trial", key.GetValue("License_Key"))
@@ -16,12 +16,14 @@ Public Class StartTests
         Assert.True(Ui.Main.btn_Select_Folder.Enabled)
         Assert.Equal("試用中", Ui.Forms.frm_License_Regist.lbl_License_Status.Text)
         Assert.Equal(0.3F, Ui.Main.Image_Quality)
+        Dim shortcut = File.ReadAllText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "DCP2.lnk"))
+        Assert.Contains("TargetPath=" & Path.GetDirectoryName(GetType(frm_Main).Assembly.Location) & "\DCP2.exe", shortcut)
 
         Ui.Run(Sub()
                    Ui.Main.Location = New Point(120, 80)
                    Ui.Main.Size = New Size(1000, 720)
                End Sub)
-        Ui.Start()
+        Ui.Start(freshRegistry:=False)
         Assert.Equal(New Point(120, 80), Ui.Run(Function() Ui.Main.Location))
         Assert.Equal(New Size(1000, 720), Ui.Run(Function() Ui.Main.Size))
     End Sub

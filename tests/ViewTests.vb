@@ -124,13 +124,13 @@ Public Class ViewTests
             key.SetValue("Start_Folder", "Auto")
             key.SetValue("Selected_Folder", folder)
         End Using
-        Ui.Start()
+        Ui.Start(freshRegistry:=False)
         Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Ui.Paths())
 
         Using key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoDcp2", True)
             key.SetValue("Selected_Folder", folder & "-gone")
         End Using
-        Ui.Start()
+        Ui.Start(freshRegistry:=False)
         Assert.Empty(Ui.Paths())
         Using key = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoDcp2")
             Assert.Equal("Manual", key.GetValue("Start_Folder"))

@@ -102,9 +102,10 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Starts DCP2 as it starts itself: new default instances, then the main window is shown.
+    ''' Starts DCP2 as it starts itself: new default instances, then the main window is shown;
+    ''' by default on a fresh registry (a first start).
     ''' </summary>
-    Public Sub Start(Optional freshRegistry As Boolean = False)
+    Public Sub Start(Optional freshRegistry As Boolean = True)
         Run(Sub()
                 For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
                     f.Close()
