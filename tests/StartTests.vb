@@ -17,7 +17,7 @@ Public Class StartTests
         Assert.Equal("試用中", Ui.Forms.frm_License_Regist.lbl_License_Status.Text)
         Assert.Equal(0.3F, Ui.Main.Image_Quality)
         Dim shortcut = File.ReadAllText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "DCP2.lnk"))
-        Assert.Contains("TargetPath=" & Path.GetDirectoryName(GetType(frm_Main).Assembly.Location) & "\DCP2.exe", shortcut)
+        Assert.Contains("TargetPath=" & System.Windows.Forms.Application.StartupPath & "\DCP2.exe", shortcut)
 
         Ui.Run(Sub()
                    Ui.Main.Location = New Point(120, 80)
