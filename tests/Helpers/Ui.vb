@@ -10,6 +10,7 @@ Imports DigiCamPartner2.My
 ''' </summary>
 Friend Module Ui
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "dcp2-test-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly ProxyPort As Integer = FreePort()
     ''' <summary>Texts of the message boxes shown, oldest first.</summary>
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
@@ -33,10 +34,27 @@ Friend Module Ui
         End Get
     End Property
 
+    Private Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+    End Function
+
+    ''' <summary>Starts a stand-in program of stubs/ (built beside the tests) and waits for its first line.</summary>
+    Public Function StartStandIn(name As String, ParamArray args As String()) As Process
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name & ".exe")
+        Dim standIn = Process.Start(New ProcessStartInfo("mono", String.Join(" ", {exe}.Concat(args).Select(Function(a) """" & a & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        standIn.StandardOutput.ReadLine()
+        Return standIn
+    End Function
+
     Private Sub EnsureThread()
         If uiThread IsNot Nothing Then Exit Sub
         Directory.CreateDirectory(Home)
         Environment.SetEnvironmentVariable("HOME", Home)
+        ' The update site stand-in is reached as the program's proxy.
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & ProxyPort & "/")
         Dim ready As New ManualResetEvent(False)
         uiThread = New Thread(Sub()
                                   ' A timer does not tick while its own handler runs, so dialogs opened
