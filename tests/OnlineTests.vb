@@ -101,4 +101,75 @@ Public Class OnlineTests
         Assert.Equal({"未入力の項目があります。", "メールアドレスが不一致です。", "有効なメールアドレスではありません。"},
                      Ui.Messages.Select(Function(m) m.Split(ChrW(13))(0)))
     End Sub
+
+    ''' <summary>Runs a command of this machine and waits for it.</summary>
+    Private Shared Sub Shell(command As String, arguments As String)
+        Using p = Process.Start(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardError = True})
+            p.StandardError.ReadToEnd()
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    ''' <summary>Decodes quoted-printable UTF-8 text.</summary>
+    Private Shared Function QuotedPrintable(encoded As String) As String
+        Dim bytes As New List(Of Byte)
+        encoded = encoded.Replace("=" & vbLf, "")
+        Dim i As Integer = 0
+        While i < encoded.Length
+            If encoded(i) = "="c AndAlso i + 2 < encoded.Length Then
+                bytes.Add(Convert.ToByte(encoded.Substring(i + 1, 2), 16))
+                i += 3
+            Else
+                bytes.AddRange(Text.Encoding.UTF8.GetBytes(encoded(i)))
+                i += 1
+            End If
+        End While
+        Return Text.Encoding.UTF8.GetString(bytes.ToArray())
+    End Function
+
+    ''' <summary>Decodes the "=?utf-8?B?...?=" and "=?utf-8?Q?...?=" words of a mail header.</summary>
+    Private Shared Function DecodeHeader(header As String) As String
+        Return Text.RegularExpressions.Regex.Replace(header, "=\?utf-8\?([BQ])\?([^?]*)\?=\s*",
+            Function(m) If(m.Groups(1).Value.ToUpper() = "B", Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(2).Value)), QuotedPrintable(m.Groups(2).Value.Replace("_", " "))),
+            Text.RegularExpressions.RegexOptions.IgnoreCase)
+    End Function
+
+    <Fact>
+    Public Sub AFilledMailForm_IsSentThroughTheMailServer()
+        Ui.Start()
+        ' A certificate for the server name, trusted in this run's home folder (the checked recipe).
+        Dim pem As String = Path.Combine(Ui.Home, "smtp.pem"), key As String = Path.Combine(Ui.Home, "smtp.key"), pfx As String = Path.Combine(Ui.Home, "smtp.pfx")
+        Shell("openssl", $"req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=smtp.googlemail.com -addext subjectAltName=DNS:smtp.googlemail.com -keyout ""{key}"" -out ""{pem}""")
+        Shell("openssl", $"pkcs12 -export -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1 -passout pass: -inkey ""{key}"" -in ""{pem}"" -out ""{pfx}""")
+        ' Mono's TLS reads the trusted certificates of the home the process started with.
+        Dim trust As New ProcessStartInfo("cert-sync", $"--quiet --user ""{pem}""") With {.UseShellExecute = False}
+        trust.EnvironmentVariables("HOME") = Path.GetDirectoryName(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData))
+        Process.Start(trust).WaitForExit()
+        Dim inbox As String = Path.Combine(Ui.Home, "inbox")
+        Dim server = Ui.StartStandIn("MailServer", inbox, pfx)
+        Try
+            Ui.WhenShown(Of frm_SendMail)(Sub(f)
+                                              f.txt_UserName.Text = "山田"
+                                              f.txt_address_1.Text = "taro@example.com"
+                                              f.txt_Address_2_A.Text = "taro"
+                                              f.txt_Address_2_B.Text = "example.com"
+                                              f.txt_Memo.Text = "印刷について質問です"
+                                              f.btn_Send.PerformClick()
+                                          End Sub)
+            Ui.Click(Ui.Main.btn_SendMail)
+        Finally
+            server.Kill()
+        End Try
+        Assert.StartsWith("青空工房にメールを送信しました。", Ui.Messages.Single())
+        Dim mail As String = File.ReadAllText(Directory.GetFiles(inbox).Single()).Replace(vbCr, "")
+        Assert.Contains("RCPT TO:<from_user@bravelor.example>", mail)
+        Assert.Contains("RCPT TO:<taro@example.com>", mail)
+        Assert.Contains("Cc: taro@example.com", mail)
+        Dim subject As String = DecodeHeader(Text.RegularExpressions.Regex.Match(mail, "^Subject: (.*(\r?\n\s.*)*)", Text.RegularExpressions.RegexOptions.Multiline).Groups(1).Value)
+        Assert.Equal("【 DCP2 連絡】 " & Format(Now, "yyyy-MM-dd") & " ： 山田 様", subject.Replace(vbLf, ""))
+        Dim body As String = mail.Substring(mail.IndexOf(vbLf & vbLf, mail.IndexOf("Subject:")) + 2).Trim()
+        If mail.Contains("Content-Transfer-Encoding: base64") Then body = Text.Encoding.UTF8.GetString(Convert.FromBase64String(body))
+        If mail.Contains("Content-Transfer-Encoding: quoted-printable") Then body = QuotedPrintable(body)
+        Assert.Contains("連絡事項：印刷について質問です", body)
+    End Sub
 End Class
