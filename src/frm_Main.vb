@@ -55,8 +55,6 @@ Public Class frm_Main
         cls_Common.prc_Create_Shortcut()
         cls_Rename.prc_Set_TimeStamp_CombBox()
         cls_Common.prc_Adjust_Controls_Location()
-        ' Under Mono the first message line stays hidden behind the status strip otherwise.
-        lbl_Msg_Bottom_1.BringToFront()
 
         '   前回のフォルダーを開く（試用期限を超過している場合は開かない）
         If frm_Settings.str_Start_Folder = "Auto" AndAlso Not is_Trial_Over Then
@@ -78,6 +76,16 @@ Public Class frm_Main
         ' Resize is raised while the designer code runs, before any window exists.
         If Not IsHandleCreated Then Exit Sub
         cls_Common.prc_Adjust_Controls_Location()
+    End Sub
+
+    ''' <summary>
+    ''' Mono can stack the status strip's window over the controls placed on it, so each paint
+    ''' of the strip raises them again, last first, which keeps their own order.
+    ''' </summary>
+    Private Sub StatusStrip1_Paint(sender As Object, e As PaintEventArgs) Handles StatusStrip1.Paint
+        For Each myControl As Control In {ProgressBar1, lbl_Msg_Bottom_2, lbl_Msg_Bottom_1, btn_UnCheck_All, btn_Check_ALL}
+            myControl.BringToFront()
+        Next
     End Sub
 
     ''' <summary>
@@ -425,6 +433,7 @@ Public Class frm_Main
 
     Private Sub btn_Settings_Click(sender As Object, e As EventArgs) Handles btn_Settings.Click
         frm_Settings.ShowDialog(Me)
+        ' frm_Settings clears the flag only after a save that passed its checks.
         is_Ignore_Event = False
     End Sub
 
