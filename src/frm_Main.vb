@@ -147,9 +147,8 @@ Public Class frm_Main
             cls_dTbl_FileInfo.prc_Update_dTbl_FileInfo(str_FileInf2, str_Selected_Folder)
         Else
             cls_dTbl_FileInfo.prc_Create_dTbl_FileInfo(str_FileInf2, str_Selected_Folder)
+            cls_dTbl_FileInfo.prc_05_dgv_FileInfo_Sort()
         End If
-        dgv_FileInfo.DataSource = cls_dTbl_FileInfo.dTbl_FileInfo
-        cls_dTbl_FileInfo.prc_05_dgv_FileInfo_Sort()
 
         '   サムネイルの作成
         is_Ignore_Event = True
