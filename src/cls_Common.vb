@@ -624,7 +624,7 @@ Public Class cls_Common
 
     Public Sub prc_Rotate_Do_Rotate()
         ' Index 0 turns 90 degrees clockwise, 1 turns 270 (90 counterclockwise) and 2 turns
-        ' 180; the same mapping is reused when the file is overwritten.
+        ' 180.
         Select Case My.Forms.frm_Main.cmb_Rotate.SelectedIndex
             Case 0
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -686,14 +686,13 @@ Public Class cls_Common
         ' otherwise the File.Delete further down would fail on the same path.
         My.Forms.frm_Main.workBitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(str_Save_FileName)))
 
-        ' The freshly read file is turned by the last chosen direction only
-        ' (int_Rotate_Index); int_Rotate_Angle is not used here.
-        Select Case int_Rotate_Index
-            Case 0
+        ' The freshly read file is turned by the net of all turns shown (int_Rotate_Angle).
+        Select Case int_Rotate_Angle Mod 360
+            Case 90
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
-            Case 1
+            Case 270
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate270FlipNone)
-            Case 2
+            Case 180
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate180FlipNone)
         End Select
 

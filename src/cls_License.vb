@@ -28,9 +28,8 @@ Public Class cls_License
         End If
 
         cls_Common.regkey.SetValue("Install_Path", cls_Common.str_Install_Path)
-        ' Registry value names ignore case, so this overwrites "App_Version" and the next launch
-        ' will not reset the trial again.
-        cls_Common.regkey.SetValue("APP_Version", cls_Common.str_App_Version)
+        ' Written under the name it is read by, so the next launch does not reset the trial again.
+        cls_Common.regkey.SetValue("App_Version", cls_Common.str_App_Version)
         Dim key As String = cls_Common.regkey.GetValue("License_Key")
         ' First_Run is stored as "yyyy/MM/dd HH:mm" text and converted back to a Date here.
         Dim dt_First_Run As Date = cls_Common.regkey.GetValue("First_Run")

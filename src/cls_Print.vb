@@ -825,6 +825,7 @@ Public Class cls_Print : Inherits frm_Main
             .lbl_Msg_Bottom_1.Text = "［印刷］［ファイル］ボタンでは、表示されている画像全体が対象となります。"
             .lbl_Msg_Bottom_2.Text = "上の画像を選択し「右」クリックすると、その画像を［印刷］［コピー］［回転］［除去］することができます。"
             .lbl_Msg_Bottom_2.BackColor = frm_Main.color_Background
+            .lbl_Msg_Bottom_2.ForeColor = Color.Black
             .lbl_Msg_Bottom_2.Visible = True
         End With
 

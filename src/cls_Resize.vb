@@ -292,7 +292,7 @@ Public Class cls_Resize
         ' This restores the yellow background set for every row during the file-size run.
         frm_Main.lbl_Msg_Bottom_2.BackColor = Color.WhiteSmoke
         With frm_Main
-            If int_Resize_Cnt = 0 Then
+            If int_Resize_Cnt + int_noResize_Cnt = 0 Then
                 .lbl_Msg_Bottom_1.ForeColor = Color.Red
                 .lbl_Msg_Bottom_1.Text = "リサイズ対象が選択されていません。"
                 .lbl_Msg_Bottom_2.Text = "リサイズしたいサムネイルにチェックを入れてください。"

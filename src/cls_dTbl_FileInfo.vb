@@ -318,6 +318,8 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
     Public Sub prc_Create_dTbl_FileInfo(ByVal prm_FileInf2 As String,
                                         ByVal prm_Selected_Folder As String)
 
+        ' The table the grid has sorted keeps indexes on its columns, so a new table is filled.
+        dTbl_FileInfo = New DataTable
         prc_Create_Columns_dTbl_FileInfo()
         prc_Store_dTbl_FileInfo(prm_Selected_Folder)
         prc_FileInfo_bin_Serialize(prm_FileInf2)

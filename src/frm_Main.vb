@@ -391,8 +391,8 @@ Public Class frm_Main
         cls_Print.prc_Print_Change_CellSize()
     End Sub
 
-    Private Sub dgv_Print_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Print.CellClick
-        If rbt_Print_Select_Thumbnail.Checked OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse dgv_Thumbnail.RowCount = 0 Then Exit Sub
+    Private Sub dgv_Print_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgv_Print.CellMouseClick
+        If e.Button <> MouseButtons.Left OrElse rbt_Print_Select_Thumbnail.Checked OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse dgv_Thumbnail.RowCount = 0 Then Exit Sub
         dgv_Print(e.ColumnIndex, e.RowIndex).Value = dgv_Thumbnail(1, int_Selected_Row).Value
         dgv_Print.ClearSelection()
     End Sub

@@ -62,9 +62,6 @@ Public Class frm_Settings
 
     'OK ボタンが押されたときには、すべての入力をチェックする。そしてレジストリに書き込む
     Private Sub btn_Save_Click(sender As Object, e As EventArgs) Handles btn_Save.Click
-        ' The flag is cleared again only at the end of a successful save.
-        frm_Main.is_Ignore_Event = True
-
         ' A Manual start image needs an existing file. An empty or removed path stops the save.
         If str_Start_Image = "Manual" AndAlso File.Exists(str_imageFileName) = False Then
             cls_Common.prc_Msg_Error("スタート画像を選択・指定してください。")
@@ -86,6 +83,9 @@ Public Class frm_Settings
             cls_Common.prc_Msg_Error("ファイルサイズを " & cls_Resize.int_minFileSize.ToString & "KB 以上にしてください。")
             Exit Sub
         End If          ' 小さなサイズで保存しようとすると、元ファイルが壊れてしまうことがある。
+
+        ' The flag is set once the checks have passed and cleared again at the end of the save.
+        frm_Main.is_Ignore_Event = True
 
         'レジストリに書き込む
         cls_Common.regkey = Registry.CurrentUser.OpenSubKey(cls_Common.mySubKey, True)

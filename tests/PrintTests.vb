@@ -38,11 +38,15 @@ Public Class PrintTests
         End Using
     End Function
 
-    Private Shared Sub RightClickCell(col As Integer, row As Integer)
+    ''' <summary>A click on a cell of the sheet, as the grid takes the mouse: button down, then click.</summary>
+    Private Shared Sub ClickCell(button As MouseButtons, col As Integer, row As Integer)
         Ui.Run(Sub()
                    Dim grid = Ui.Main.dgv_Print
-                   GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).
-                       Invoke(grid, {New DataGridViewCellMouseEventArgs(col, row, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+                   Dim cell As Rectangle = grid.GetCellDisplayRectangle(col, row, False)
+                   Dim args As New MouseEventArgs(button, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+                   For Each name In {"OnMouseDown", "OnMouseClick"}
+                       GetType(DataGridView).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {args})
+                   Next
                End Sub)
     End Sub
 
@@ -84,7 +88,7 @@ Public Class PrintTests
     Public Sub TheCellMenu_TurnsRemovesCopiesAndPrintsOnePicture()
         Dim folder As String = OpenSheet()
         Dim main = Ui.Main
-        RightClickCell(1, 0)
+        ClickCell(MouseButtons.Right, 1, 0)
         Ui.Run(Sub() main.cms_Print_Rotate_R90.PerformClick())
         ' The sheet holds the thumbnails, 30 % of the 42 x 30 pictures.
         Assert.Equal(New Size(9, 13), Ui.Run(Function() CType(main.dgv_Print(1, 0).Value, Bitmap).Size))
@@ -99,7 +103,7 @@ Public Class PrintTests
         Ui.Run(Sub() main.cms_Print_Printer.PerformClick())
         Assert.Equal({"0_0"}, XpsCells(folder))
 
-        RightClickCell(0, 1)
+        ClickCell(MouseButtons.Right, 0, 1)
         Ui.Run(Sub() main.cms_Print_Remove.PerformClick())
         Assert.Equal({0, 1, -1, 3}, Sheet())
     End Sub
@@ -112,14 +116,18 @@ Public Class PrintTests
         Assert.True(main.btn_Print_File.Visible)
         Assert.Equal({-1, -1, -1, -1}, Sheet())
         Ui.SelectRow(5)
-        Ui.Run(Sub()
-                   GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).
-                       Invoke(main.dgv_Print, {New DataGridViewCellEventArgs(1, 1)})
-               End Sub)
+        ClickCell(MouseButtons.Left, 1, 1)
         Assert.Equal({-1, -1, -1, 5}, Sheet())
+        ' A right click opens the cell's menu and leaves its picture in place.
+        Ui.SelectRow(2)
+        ClickCell(MouseButtons.Right, 1, 1)
+        Ui.Run(Sub() main.cms_Print_Rotate_R90.PerformClick())
+        Assert.Equal({-1, -1, -1, 5}, Sheet())
+        Assert.Equal(New Size(9, 14), Ui.Run(Function() CType(main.dgv_Print(1, 1).Value, Bitmap).Size))
 
         Ui.Click(main.btn_Print_File)
         Assert.Equal("出力したファイルを開きますか？", Ui.Messages.Last())
+        Assert.Equal(Color.Black, main.lbl_Msg_Bottom_2.ForeColor)
         Assert.Equal({"0_0", "0_1", "1_0", "1_1"}, XpsCells(folder))
         Ui.Click(main.btn_Print_Copy)
         Assert.Equal("クリップボードにコピーしました。", Ui.Messages.Last())

@@ -70,6 +70,14 @@ Public Class ResizeTests
                    main.rbt_Resize_FileSize.Checked = True
                    main.txt_Resize_FileSize_KB.Text = "100"
                End Sub)
+        ' With only the small picture checked, its unchanged copy is reported.
+        Ui.Run(Sub() main.dgv_Thumbnail(0, 0).Value = False)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Click(main.btn_Resize_Execute)
+        Assert.Equal("0 個の画像をリサイズしました。", main.lbl_Msg_Bottom_1.Text)
+        Assert.Equal("1 個の画像はリサイズ不要（指定サイズ以下）でした。", main.lbl_Msg_Bottom_2.Text)
+
+        Ui.Run(Sub() main.dgv_Thumbnail(0, 0).Value = True)
         Ui.Answers.Enqueue(DialogResult.Yes)
         Ui.Click(main.btn_Resize_Execute)
 

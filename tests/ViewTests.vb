@@ -16,6 +16,17 @@ Public Class ViewTests
             Assert.Equal(folder, key.GetValue("Selected_Folder"))
         End Using
 
+        ' In the same run a new folder, then a cached one, are read whole.
+        Dim second As String = Pictures.NewFolder()
+        For i As Integer = 1 To 6
+            Pictures.WriteJpeg(Path.Combine(second, "n" & i & ".jpg"), 20, 20)
+        Next
+        Ui.OpenFolder(second)
+        Assert.Equal(6, Ui.Paths().Count)
+        Assert.Equal(6, Split(File.ReadAllText(Path.Combine(second, "FileInf2.bin")), "<FileName_wo_Path>").Length - 1)
+        Ui.OpenFolder(folder)
+        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Ui.Paths())
+
         Ui.SelectRow(2)
         Assert.Equal("c.jpg", Ui.Cell(main.dgv_View, 1, 0))
         Assert.Equal("48 x 64", Ui.Cell(main.dgv_View, 1, 3))
@@ -63,10 +74,14 @@ Public Class ViewTests
         ' The orange block of the picture is back at the top left.
         Assert.True(Ui.Run(Function() main.workBitmap.GetPixel(2, 2).R) > 200)
 
-        Ui.Run(Sub() main.cmb_Rotate.SelectedIndex = 0)
+        ' Left then 180: the file is saved as shown, a quarter turn right (the orange block top right).
+        For Each index In {1, 2}
+            Ui.Run(Sub() main.cmb_Rotate.SelectedIndex = index)
+        Next
         Ui.Click(main.btn_Rotate_Fix)
         Using saved As New Bitmap(Path.Combine(folder, "a.jpg"))
             Assert.Equal(New Size(48, 64), saved.Size)
+            Assert.True(saved.GetPixel(45, 2).R > 200)
         End Using
         Assert.Equal({48, 64}, {CInt(Ui.Cell(main.dgv_Thumbnail, 4, 0)), CInt(Ui.Cell(main.dgv_Thumbnail, 5, 0))})
         Assert.Equal("48 x 64", Ui.Cell(main.dgv_View, 1, 3))

@@ -13,7 +13,13 @@ Public Class WindowsTests
     <Fact>
     Public Sub Settings_AreSaved_ShownInTheMainWindow_AndReadBackAtTheNextStart()
         Ui.Start()
+        Ui.FileToOpen = Path.Combine(Ui.Home, "start.jpg")
+        Pictures.WriteJpeg(Ui.FileToOpen, 64, 48)
         Ui.WhenShown(Of frm_Settings)(Sub(f)
+                                          ' A refused save leaves the window working: the start image is still picked.
+                                          f.txt_Resize_Ratio.Text = "150"
+                                          f.btn_Save.PerformClick()
+                                          f.rbt_StartImage_Manual.Checked = True
                                           f.txt_Resize_Ratio.Text = "40"
                                           f.txt_Resize_Pixel.Text = "1200"
                                           f.rbt_Desktop_ShortCut_No.Checked = True
@@ -21,6 +27,8 @@ Public Class WindowsTests
                                           f.btn_Save.PerformClick()
                                       End Sub)
         Ui.Click(Ui.Main.btn_Settings)
+        Assert.Equal("縮小率を 99% 以下にしてください。", Ui.Messages.Single())
+        Assert.Equal(Ui.FileToOpen, RegistryValue("Start_Image"))
         Assert.Equal(40, RegistryValue("Resize_Ratio"))
         Assert.Equal("No", RegistryValue("Desktop_Shortcut"))
         Assert.Equal("40", Ui.Main.cmb_Resize_Ratio.Text)
@@ -151,6 +159,14 @@ Public Class WindowsTests
     Public Sub TheTrial_EndsAfter30Days_AndThenNoFolderCanBeChosen(daysAgo As Integer, over As Boolean)
         Dim folder As String = Pictures.SampleFolder()
         Ui.Start()
+        ' A new version restarts the trial once, and the version it writes is the one read next time.
+        Using key = Registry.CurrentUser.OpenSubKey(SubKey, True)
+            key.SetValue("App_Version", "0.9.0.0")
+            key.SetValue("First_Run", Format(Date.Now.AddDays(-40), "yyyy/MM/dd HH:mm"))
+        End Using
+        Ui.Start(freshRegistry:=False)
+        Assert.False(Ui.Main.is_Trial_Over)
+        Assert.Equal(Ui.Forms.cls_Common.str_App_Version, RegistryValue("App_Version"))
         Using key = Registry.CurrentUser.OpenSubKey(SubKey, True)
             key.SetValue("First_Run", Format(Date.Now.AddDays(-daysAgo), "yyyy/MM/dd HH:mm"))
             key.SetValue("Start_Folder", "Auto")

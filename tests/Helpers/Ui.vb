@@ -14,6 +14,8 @@ Friend Module Ui
     ''' <summary>Texts of the message boxes shown, oldest first.</summary>
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>The file a file dialog picks (OK alone when none is set).</summary>
+    Public FileToOpen As String
     Private ReadOnly formActions As New Dictionary(Of Type, Action(Of Form))
     ''' <summary>Windows answered and still open (a dialog window may be shown again later).</summary>
     Private ReadOnly answered As New HashSet(Of Form)
@@ -134,6 +136,7 @@ Friend Module Ui
                 If freshRegistry Then Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\JaltazoDcp2", False)
                 Messages.Clear()
                 Answers.Clear()
+                FileToOpen = Nothing
                 formActions.Clear()
                 MyProject.Forms.frm_Main.Show()
             End Sub)
@@ -174,7 +177,14 @@ Friend Module Ui
                 Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), If(buttons.Any(Function(b) b.DialogResult = DialogResult.No), DialogResult.No, DialogResult.OK))
                 f.DialogResult = answer
             ElseIf name = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                f.DialogResult = DialogResult.OK
+                Dim fileDialog = TryCast(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), FileDialog)
+                If fileDialog Is Nothing OrElse FileToOpen Is Nothing Then
+                    f.DialogResult = DialogResult.OK
+                Else
+                    ' The file's name is typed into the dialog's name box and opened.
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fileDialog), ComboBox).Text = FileToOpen
+                    CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(fileDialog), Button).PerformClick()
+                End If
             ElseIf formActions.ContainsKey(f.GetType()) Then
                 Dim action = formActions(f.GetType())
                 f.BeginInvoke(Sub() action(f))
