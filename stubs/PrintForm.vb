@@ -1,6 +1,7 @@
 ' Stand-in for the Visual Basic PowerPacks PrintForm, which is not on this machine: Print draws
-' the form's client area and hands it on to System.Drawing.Printing by PrintAction: a preview
-' dialog, the default printer, or an image file at PrintFileName.
+' the form's client area as the form shows it, its controls included, and hands it on to
+' System.Drawing.Printing by PrintAction: a preview dialog, the default printer, or an image file
+' at PrintFileName.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Drawing.Printing
@@ -27,7 +28,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
 
         Public Sub Print(printForm As Form, printFlags As PrintOption)
             Dim picture As New Bitmap(printForm.ClientSize.Width, printForm.ClientSize.Height)
-            printForm.DrawToBitmap(picture, New Rectangle(Point.Empty, picture.Size))
+            DrawWithControls(printForm, picture, Point.Empty)
 
             If PrintAction = PrintAction.PrintToFile Then
                 Dim fileName As String = PrintFileName
@@ -48,6 +49,18 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             Else
                 document.Print()
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Draws the control at the given place, then its visible controls at theirs, the lowest
+        ''' first (Mono's DrawToBitmap draws one control alone).
+        ''' </summary>
+        Private Shared Sub DrawWithControls(control As Control, picture As Bitmap, at As Point)
+            control.DrawToBitmap(picture, New Rectangle(at, control.Size))
+            For i As Integer = control.Controls.Count - 1 To 0 Step -1
+                Dim child As Control = control.Controls(i)
+                If child.Visible Then DrawWithControls(child, picture, New Point(at.X + child.Left, at.Y + child.Top))
+            Next
         End Sub
     End Class
 End Namespace

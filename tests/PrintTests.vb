@@ -150,6 +150,9 @@ Public Class PrintTests
         Assert.Same(Ui.Cell(main.dgv_Thumbnail, 1, 3), cells(1))
         Using saved As New Bitmap(picture)
             Assert.Equal(New Size(620, 714), saved.Size)
+            ' The sheet's pictures are on it: the orange of their top left.
+            Dim colours = From x In Enumerable.Range(0, 620) From y In Enumerable.Range(0, 714) Select saved.GetPixel(x, y)
+            Assert.Contains(colours, Function(c) c.R > 200 AndAlso c.G > 120 AndAlso c.B < 80)
         End Using
     End Sub
 End Class
