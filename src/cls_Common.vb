@@ -683,8 +683,10 @@ Public Class cls_Common
         str_Save_FileName = CStr(My.Forms.frm_Main.dgv_Thumbnail(2, My.Forms.frm_Main.int_Selected_Row).Value)
         My.Forms.frm_Main.workBitmap = Nothing
         ' The bytes are read into memory first so that the Bitmap holds no lock on the file;
-        ' otherwise the File.Delete further down would fail on the same path.
-        My.Forms.frm_Main.workBitmap = New Bitmap(New MemoryStream(File.ReadAllBytes(str_Save_FileName)))
+        ' otherwise the File.Delete further down would fail on the same path. They are kept to
+        ' put the file back if the save fails.
+        Dim byt_Original As Byte() = File.ReadAllBytes(str_Save_FileName)
+        My.Forms.frm_Main.workBitmap = New Bitmap(New MemoryStream(byt_Original))
 
         ' The freshly read file is turned by the net of all turns shown (int_Rotate_Angle).
         Select Case int_Rotate_Angle Mod 360
@@ -710,30 +712,35 @@ Public Class cls_Common
             Case "Delete"
         End Select
 
-        ' From here until Save returns, the picture exists only in workBitmap, so an exception
-        ' in Save leaves no file at this path.
+        ' From here until Save returns, the picture exists only in workBitmap and byt_Original;
+        ' an exception in Save writes the original bytes back before it goes on.
         File.Delete(str_Save_FileName)
 
         str_Extension = Path.GetExtension(str_Save_FileName).ToLower()
-        Select Case str_Extension
-            Case ".jpg"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
-            Case ".jpeg"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
-            Case ".png"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Png)
-            Case ".tif"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Tiff)
-            Case ".tiff"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Tiff)
-            Case ".bmp"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Bmp)
-            Case ".gif"
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Gif)
-            ' Any other extension is still written as JPEG under the same file name.
-            Case Else
-                My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
-        End Select
+        Try
+            Select Case str_Extension
+                Case ".jpg"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+                Case ".jpeg"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+                Case ".png"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Png)
+                Case ".tif"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Tiff)
+                Case ".tiff"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Tiff)
+                Case ".bmp"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+                Case ".gif"
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Gif)
+                ' Any other extension is still written as JPEG under the same file name.
+                Case Else
+                    My.Forms.frm_Main.workBitmap.Save(str_Save_FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            End Select
+        Catch
+            File.WriteAllBytes(str_Save_FileName, byt_Original)
+            Throw
+        End Try
 
         fi = New FileInfo(str_Save_FileName)
         lng_FileSize = fi.Length
@@ -745,17 +752,23 @@ Public Class cls_Common
         My.Forms.cls_dTbl_FileInfo.dTbl_FileInfo.Rows(My.Forms.frm_Main.int_Selected_Row)(2) = dt_Update
 
         fs = New FileStream(str_Save_FileName.ToString(), FileMode.Open, FileAccess.ReadWrite)
-        int_Width = Image.FromStream(fs).Width
-        int_Height = Image.FromStream(fs).Height
+        ' The file is decoded once; the stream is closed even when decoding throws.
+        Try
+            Using img As Image = Image.FromStream(fs)
+                int_Width = img.Width
+                int_Height = img.Height
+            End Using
+        Finally
+            fs.Close()
+        End Try
         My.Forms.cls_dTbl_FileInfo.dTbl_FileInfo.Rows(My.Forms.frm_Main.int_Selected_Row)(28) = int_Width
         My.Forms.cls_dTbl_FileInfo.dTbl_FileInfo.Rows(My.Forms.frm_Main.int_Selected_Row)(29) = int_Height
-        fs.Close()
 
         With My.Forms.frm_Main
             .dgv_Thumbnail(3, My.Forms.frm_Main.int_Selected_Row).Value = lng_FileSize
             .dgv_Thumbnail(4, My.Forms.frm_Main.int_Selected_Row).Value = int_Width
             .dgv_Thumbnail(5, My.Forms.frm_Main.int_Selected_Row).Value = int_Height
-            .dgv_View(1, 1).Value = Format(dt_Update, "yyyy/MM/dd hh:mm.ss")
+            .dgv_View(1, 1).Value = Format(dt_Update, "yyyy/MM/dd HH:mm:ss")
             ' For example, 2,345,678 bytes shows as "2,345,678 B (2,291 KB)", with the KB
             ' figure rounded.
             .dgv_View(1, 2).Value = Format(lng_FileSize, "0,0") & " B (" & Format(lng_FileSize / 1024, "0,0") & " KB)"

@@ -141,16 +141,13 @@ Public Class cls_Rename
 
                     Case 0
                         '001,  002,  003････の場合
-                        prc_Store_aryFileName()
 
                         ' The number comes from the row index, not from a count of checked rows.
                         ' With only rows 0 and 2 checked, the copies are 0001 and 0003. Past 9999
                         ' the number grows to five digits.
                         newFileName = Format(i + 1, "0000") & cls_Common.str_Extension
-                        ' The source is the i-th name of the sorted list, while the check box and
-                        ' the number come from grid row i. Row and file match only when the grid
-                        ' rows are already in ascending name order.
-                        System.IO.File.Copy(ary_FileName(i),
+                        ' The source, the check box and the number all come from grid row i.
+                        System.IO.File.Copy(.dgv_Thumbnail(2, i).Value,
                             cls_Common.str_SubFolder & "\" & newFileName, True)
                         int_Rename_Cnt += 1
 
@@ -176,10 +173,8 @@ Public Class cls_Rename
                         ' without touching the status labels.
                         If cls_Common.Msg_YesNo = False Then GoTo Rename_Exit
 
-                        prc_Store_aryFileName()
-
                         newFileName = .txt_Rename_Input_1.Text & "_" & Format(i + 1, "0000") & cls_Common.str_Extension
-                        System.IO.File.Copy(ary_FileName(i),
+                        System.IO.File.Copy(.dgv_Thumbnail(2, i).Value,
                             cls_Common.str_SubFolder & "\" & newFileName, True)
                         int_Rename_Cnt += 1
 
@@ -373,8 +368,8 @@ Rename_Exit:
 
         Dim dt As Date
 
-        ' Converted from the combo texts with the current culture. prc_Check_TimeStamp only
-        ' confirms the fields are non-empty, so text that is not a valid date throws here.
+        ' Converted from the combo texts with the current culture. prc_Check_TimeStamp has
+        ' confirmed that they make a date.
         dt = frm_Main.cmb_Rename_TimeStamp_Year.Text & "/" & frm_Main.cmb_Rename_TimeStamp_Month.Text _
                  & "/" & frm_Main.cmb_Rename_TimeStamp_Day.Text _
                  & " " & frm_Main.cmb_Rename_TimeStamp_Hour.Text & ":" & frm_Main.cmb_Rename_TimeStamp_Minutes.Text
@@ -422,8 +417,8 @@ Rename_Exit:
     ''' </summary>
     Public Sub prc_Check_TimeStamp()
 
-        ' Starts True and is cleared if any of the five fields is empty. The values themselves are
-        ' not checked.
+        ' Starts True and is cleared if any of the five fields is empty or together they are no
+        ' date, such as a day the month lacks.
         is_TimeStamp_OK = True
 
         With frm_Main
@@ -432,6 +427,8 @@ Rename_Exit:
                 OrElse .cmb_Rename_TimeStamp_Day.Text.Length = 0 _
                 OrElse .cmb_Rename_TimeStamp_Hour.Text.Length = 0 _
                 OrElse .cmb_Rename_TimeStamp_Minutes.Text.Length = 0 _
+                OrElse Not IsDate(.cmb_Rename_TimeStamp_Year.Text & "/" & .cmb_Rename_TimeStamp_Month.Text & "/" & .cmb_Rename_TimeStamp_Day.Text _
+                                  & " " & .cmb_Rename_TimeStamp_Hour.Text & ":" & .cmb_Rename_TimeStamp_Minutes.Text) _
                 Then
                 is_TimeStamp_OK = False
             End If

@@ -88,9 +88,9 @@ Public Class cls_Resize
     Sub prc_Resize_Execute()
         Select Case str_Resize_type
             Case Is = "Ratio"
-                ' The ratio must be non-empty and at most int_maxRatio. The pixel and file-size
+                ' The ratio must be a number and at most int_maxRatio. The pixel and file-size
                 ' checks below follow the same pattern with their own limits.
-                If frm_Main.cmb_Resize_Ratio.Text = "" OrElse CInt(frm_Main.cmb_Resize_Ratio.Text) > int_maxRatio Then
+                If Not IsNumeric(frm_Main.cmb_Resize_Ratio.Text) OrElse CInt(frm_Main.cmb_Resize_Ratio.Text) > int_maxRatio Then
                     frm_Main.is_Error_Exist = True
                     cls_Common.prc_Msg_Error("縮小率が正しくありません。" & vbCr &
                                              int_maxRatio.ToString & "％ 以下を指定してください。")
@@ -98,7 +98,7 @@ Public Class cls_Resize
                     prc_Resize_Ratio()
                 End If
             Case Is = "Pixel"
-                If frm_Main.cmb_Resize_Pixel.Text = "" OrElse CInt(frm_Main.cmb_Resize_Pixel.Text) > int_maxPixel Then
+                If Not IsNumeric(frm_Main.cmb_Resize_Pixel.Text) OrElse CInt(frm_Main.cmb_Resize_Pixel.Text) > int_maxPixel Then
                     frm_Main.is_Error_Exist = True
                     cls_Common.prc_Msg_Error("ピクセル数が正しくありません。" & vbCr &
                                              int_maxPixel.ToString & " 以下を指定してください。")
@@ -109,7 +109,7 @@ Public Class cls_Resize
             Case Is = "FileSize"
                 ' File size has a lower bound rather than an upper one. Below int_minFileSize KB
                 ' the request is rejected.
-                If (frm_Main.txt_Resize_FileSize_KB.Text = "" OrElse CInt(frm_Main.txt_Resize_FileSize_KB.Text) < int_minFileSize) Then
+                If (Not IsNumeric(frm_Main.txt_Resize_FileSize_KB.Text) OrElse CInt(frm_Main.txt_Resize_FileSize_KB.Text) < int_minFileSize) Then
                     frm_Main.is_Error_Exist = True
                     cls_Common.prc_Msg_Error("ファイルサイズが正しくありません。" & vbCr &
                                              int_minFileSize.ToString & "KB 以上を指定してください。")
@@ -175,6 +175,7 @@ Public Class cls_Resize
                 End With
 
                 prc_Resize_File_Save()
+                If .is_Error_Exist Then Exit For
                 If .chk_Resize_ShowProcess.Checked = True Then
                     .pct_Enlarge.BackgroundImage = frm_Main.dgv_Thumbnail.Item(1, int_Resize_Row).Value
                     .lbl_Msg_Top.Text = System.IO.Path.GetFileName(
@@ -231,6 +232,7 @@ Public Class cls_Resize
                 End With
 
                 prc_Resize_File_Save()
+                If .is_Error_Exist Then Exit For
                 If .chk_Resize_ShowProcess.Checked = True Then
                     .pct_Enlarge.BackgroundImage = frm_Main.dgv_Thumbnail.Item(1, int_Resize_Row).Value
                     .lbl_Msg_Top.Text = frm_Main.dgv_Thumbnail.Item(2, int_Resize_Row).Value
@@ -287,6 +289,7 @@ Public Class cls_Resize
                     Continue For
                 End If
                 prc_Resize_Filesize_Trial_Loop(int_Resize_Row)
+                If .is_Error_Exist Then Exit For
             Next
         End With
         ' This restores the yellow background set for every row during the file-size run.
@@ -350,6 +353,7 @@ Public Class cls_Resize
             End With
 
             prc_Resize_File_Save()
+            If frm_Main.is_Error_Exist Then Exit Sub
             ' The loop's exit test reads the size of the file just written, not an estimate. Each
             ' pass overwrites the same output name, so the last pass that gets at or under the
             ' target is the copy that remains.
@@ -434,7 +438,9 @@ Public Class cls_Resize
                 End Using
 
             Catch ex As Exception
-
+                ' The failure is shown and ends the run, so the picture is not counted as resized.
+                frm_Main.is_Error_Exist = True
+                cls_Common.prc_Msg_Error(ex.Message)
             End Try
         End If
 

@@ -432,19 +432,29 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
                             Or F_Extension = ".JPEG" _
                             Or F_Extension = ".TIF" _
                             Or F_Extension = ".TIFF" Then
-                        myBitmap = New Bitmap(strImageFullName)
-                        exif = New ExifReader(myBitmap)
-                        ' Exif fields are read only when DateTimeOriginal is present. Otherwise
-                        ' the row keeps every initialized default, including empty GPS fields.
-                        If IsNothing(exif.Item(PropertyTagId.ExifDTOrig)) Then
-                            'Do nothing
-                        Else
-                            prc_Get_Exif_Info()
-                            prc_Get_Exif_Verion_Info()
-                            prc_Get_Exif_GPS()
-                        End If
-                        ' A Bitmap built from a path keeps the file locked until it is disposed.
-                        myBitmap.Dispose()
+                        ' A file whose Exif reading throws keeps what was read so far and the
+                        ' defaults; one that is no picture at all is skipped. Either way the scan
+                        ' goes on with the next file.
+                        myBitmap = Nothing
+                        Try
+                            myBitmap = New Bitmap(strImageFullName)
+                            exif = New ExifReader(myBitmap)
+                            ' Exif fields are read only when DateTimeOriginal is present. Otherwise
+                            ' the row keeps every initialized default, including empty GPS fields.
+                            If IsNothing(exif.Item(PropertyTagId.ExifDTOrig)) Then
+                                'Do nothing
+                            Else
+                                prc_Get_Exif_Info()
+                                prc_Get_Exif_Verion_Info()
+                                prc_Get_Exif_GPS()
+                            End If
+                        Catch ex As Exception
+                            Debug.WriteLine("▶［cls_dTbl_FileInfo］prc_Store_dTbl_FileInfo：" & ex.Message)
+                            If myBitmap Is Nothing Then Continue For
+                        Finally
+                            ' A Bitmap built from a path keeps the file locked until it is disposed.
+                            If myBitmap IsNot Nothing Then myBitmap.Dispose()
+                        End Try
                     End If
                     prc_Add_Rows_dTbl_FileInfo()
                 End If
@@ -696,16 +706,23 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
                         Or F_Extension = ".JPEG" _
                         Or F_Extension = ".TIF" _
                         Or F_Extension = ".TIFF" Then
-                            myBitmap = New Bitmap(strImageFullName)
-                            exif = New ExifReader(myBitmap)
-                            If IsNothing(exif.Item(PropertyTagId.ExifDTOrig)) Then
-                                'Do nothing
-                            Else
-                                prc_Get_Exif_Info()
-                                prc_Get_Exif_Verion_Info()
-                                prc_Get_Exif_GPS()
-                            End If
-                            myBitmap.Dispose()
+                            myBitmap = Nothing
+                            Try
+                                myBitmap = New Bitmap(strImageFullName)
+                                exif = New ExifReader(myBitmap)
+                                If IsNothing(exif.Item(PropertyTagId.ExifDTOrig)) Then
+                                    'Do nothing
+                                Else
+                                    prc_Get_Exif_Info()
+                                    prc_Get_Exif_Verion_Info()
+                                    prc_Get_Exif_GPS()
+                                End If
+                            Catch ex As Exception
+                                Debug.WriteLine("▶［cls_dTbl_FileInfo］prc_04_Renew_FileInfo_Add：" & ex.Message)
+                                If myBitmap Is Nothing Then Continue For
+                            Finally
+                                If myBitmap IsNot Nothing Then myBitmap.Dispose()
+                            End Try
                         End If
                         prc_Add_Rows_dTbl_FileInfo()
                         ' This count decides whether prc_Update_dTbl_FileInfo rewrites the cache.
@@ -802,17 +819,20 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
     ''' <remarks></remarks>
     Public Sub prc_FileInfo_bin_Deserialize(ByVal prm_FileName As String)
         Try
-            Dim objFileStream As New FileStream(prm_FileName, FileMode.Open)
-            Dim dTbl_Read As New DataTable
-            dTbl_Read.ReadXml(objFileStream)
-            ' This replaces the table instance, so any grid still bound to the old table has to be
-            ' rebound, as prc_Update_dTbl_FileInfo does.
-            dTbl_FileInfo = dTbl_Read
-            objFileStream.Close()
+            Using objFileStream As New FileStream(prm_FileName, FileMode.Open)
+                Dim dTbl_Read As New DataTable
+                dTbl_Read.ReadXml(objFileStream)
+                ' This replaces the table instance, so any grid still bound to the old table has to be
+                ' rebound, as prc_Update_dTbl_FileInfo does.
+                dTbl_FileInfo = dTbl_Read
+            End Using
         Catch ex As Exception
             MessageBox.Show("▶▶ 例外発生［cls_dTbl_FileInfo］prc_FileInfo_bin_Deserialize：(FileInf2.bin)=" & vbCr _
                             & prm_FileName & vbCr _
                             & ex.Message)
+            ' An unreadable cache is replaced by an empty table, which the update fills again.
+            dTbl_FileInfo = New DataTable
+            prc_Create_Columns_dTbl_FileInfo()
         End Try
     End Sub
 #Region "IO.FileInfo"
@@ -834,13 +854,14 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
 
             '--------------------
             ' 画像の縦横幅を取得(int_Image_Width, int_Image_Height)
-            Dim fs As New FileStream(
+            Using fs As New FileStream(
                                     frm_Main.str_FileName_with_Path,
                                     FileMode.Open,
-                                    FileAccess.Read)
-            int_Image_Width = System.Drawing.Image.FromStream(fs).Width
-            int_Image_Height = System.Drawing.Image.FromStream(fs).Height
-            fs.Close()
+                                    FileAccess.Read),
+                  img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+                int_Image_Width = img.Width
+                int_Image_Height = img.Height
+            End Using
         Catch ex As Exception
             Debug.WriteLine("▶［cls_dTbl_FileInfo］prc_Get_IO_FileInfo：" & ex.Message)
         End Try
@@ -955,8 +976,13 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
             str_数値分子 = str_Working.Substring(0, int_分数位置)
             str_数値分母 = str_Working.Substring(int_分数位置 + 1, str_Working.Length - int_分数位置 - 1)
             ' The result is 1/(denominator/numerator) rounded to a whole number. For example,
-            ' "10/1250" gives "1/125".
-            str_Exif_ShutterSpeed = "1/" & Format(CInt(str_数値分母) / CInt(str_数値分子), "0")
+            ' "10/1250" gives "1/125". Longer than half a second it is shown in seconds: "25/10"
+            ' gives "2.5秒".
+            If CInt(str_数値分子) * 2 > CInt(str_数値分母) Then
+                str_Exif_ShutterSpeed = Format(CInt(str_数値分子) / CInt(str_数値分母), "0.#") & "秒"
+            Else
+                str_Exif_ShutterSpeed = "1/" & Format(CInt(str_数値分母) / CInt(str_数値分子), "0")
+            End If
         End If
 
         '------------------------------------------------
@@ -1151,10 +1177,10 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
             int_小数点 = strWork1.IndexOf(".")
             int_文字数 = strWork1.Length
             cnv_GPS_LatitudeMinutes = CSng(strWork1.Substring(0, int_小数点)).ToString
-            ' The digits after the point are read as one whole number, multiplied by 60 and
-            ' divided by 100. For example, "18.52" gives minutes "18" and seconds "31.2". When the
-            ' string has no ".", both cnv fields are left unchanged.
-            cnv_GPS_LatitudeSeconds = (((CInt(strWork1.Substring(int_小数点 + 1, int_文字数 - int_小数点 - 1)) * 60) / 100)).ToString
+            ' The fraction of a minute, multiplied by 60, gives the seconds. For example, "18.52"
+            ' gives minutes "18" and seconds "31.2", "18.5" seconds "30". When the string has no
+            ' ".", both cnv fields are left unchanged.
+            cnv_GPS_LatitudeSeconds = (Val("0" & strWork1.Substring(int_小数点)) * 60).ToString
         End If
 
         strWork1 = str_GPS_LongitudeMinutes
@@ -1162,7 +1188,7 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
             int_小数点 = strWork1.IndexOf(".")
             int_文字数 = strWork1.Length
             cnv_GPS_LongitudeMinutes = CSng(strWork1.Substring(0, int_小数点)).ToString
-            cnv_GPS_LongitudeSeconds = (((CInt(strWork1.Substring(int_小数点 + 1, int_文字数 - int_小数点 - 1)) * 60) / 100)).ToString
+            cnv_GPS_LongitudeSeconds = (Val("0" & strWork1.Substring(int_小数点)) * 60).ToString
         End If
     End Sub
 #End Region

@@ -108,8 +108,12 @@ Public Class RenameTests
         Assert.Equal(New Date(2015, 8, 23, 18, 0, 0), File.GetLastWriteTime(Path.Combine(folder, "c.png")))
         Assert.StartsWith("2 個のファイルの更新日時を ", Ui.Messages.Single())
 
-        Ui.Run(Sub() main.cmb_Rename_TimeStamp_Minutes.Text = "")
-        Ui.Click(main.btn_Rename_TimeStamp_Execute)
-        Assert.StartsWith("日時の項目に未入力があります。", Ui.Messages.Last())
+        ' A day the month lacks is refused like an empty field.
+        For Each setField As Action In {Sub() main.cmb_Rename_TimeStamp_Day.Text = "29", Sub() main.cmb_Rename_TimeStamp_Minutes.Text = ""}
+            Ui.Run(setField)
+            Ui.Click(main.btn_Rename_TimeStamp_Execute)
+            Assert.StartsWith("日時の項目に未入力があります。", Ui.Messages.Last())
+        Next
+        Assert.Equal(New Date(2021, 2, 28, 13, 45, 0), File.GetLastWriteTime(Path.Combine(folder, "a.jpg")))
     End Sub
 End Class

@@ -93,6 +93,7 @@ Public Class ResizeTests
     <InlineData("Ratio", "100", "縮小率が正しくありません。")>
     <InlineData("Pixel", "9601", "ピクセル数が正しくありません。")>
     <InlineData("FileSize", "99", "ファイルサイズが正しくありません。")>
+    <InlineData("FileSize", "abc", "ファイルサイズが正しくありません。")>
     Public Sub AValueOutsideItsLimit_IsRefused_AndNothingIsWritten(mode As String, value As String, message As String)
         Dim folder As String = OpenPictures()
         Dim main = Ui.Main
@@ -107,6 +108,15 @@ Public Class ResizeTests
         Assert.StartsWith(message, Ui.Messages.Single())
         Assert.False(Directory.Exists(Path.Combine(folder, "DCP_Resize")))
         Assert.Equal("", main.lbl_Msg_Bottom_1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ACopyThatCannotBeWritten_IsReported_AndNotCountedAsResized()
+        Dim folder As String = OpenPictures()
+        Directory.CreateDirectory(Path.Combine(folder, "DCP_Resize", "50%_p1.jpg"))
+        Ui.Click(Ui.Main.btn_Resize_Execute)
+        Assert.Single(Ui.Messages)
+        Assert.Equal("", Ui.Main.lbl_Msg_Bottom_1.Text)
     End Sub
 
     <Fact>

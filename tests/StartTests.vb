@@ -32,14 +32,23 @@ Public Class StartTests
     Public Sub ReadingAFolder_TakesPicturesWithTheirExif_AndSkipsOtherFiles()
         Ui.Start()
         Dim folder As String = Pictures.SampleFolder()
+        ' Odd files: a 2.5 s exposure with GPS minutes of one decimal, GPS without its latitude
+        ' (reading it throws), and a .jpg that is no picture.
+        Pictures.WriteJpeg(Path.Combine(folder, "e.jpg"), 64, 48, Pictures.CameraTags().Select(Function(t) If(t.Id = &H829A, Pictures.Rational(&H829A, 25, 10), t)).ToList(),
+                           {Pictures.Ascii(1, "N"), Pictures.Rational(2, 35, 1, 185, 10, 0, 1), Pictures.Ascii(3, "E"), Pictures.Rational(4, 139, 1, 10, 3, 0, 1)}.ToList())
+        Pictures.WriteJpeg(Path.Combine(folder, "f.jpg"), 64, 48, Pictures.CameraTags(), {Pictures.Ascii(1, "N")}.ToList())
+        File.WriteAllText(Path.Combine(folder, "g.jpg"), "no picture")
         Dim table As DataTable = Ui.Run(Function()
                                             Ui.Forms.cls_dTbl_FileInfo.prc_Create_dTbl_FileInfo(folder & "\FileInf2.bin", folder)
                                             Return Ui.Forms.cls_dTbl_FileInfo.dTbl_FileInfo
                                         End Function)
 
         Dim names = table.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("FileName_wo_Path"))).OrderBy(Function(n) n).ToList()
-        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, names)
+        Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png", "e.jpg", "f.jpg"}, names)
         Assert.True(File.Exists(Path.Combine(folder, "FileInf2.bin")))
+        Assert.Equal("2.5秒", table.Select("FileName_wo_Path = 'e.jpg'")(0)("Exif_ShutterSpeed"))
+        Assert.Equal("30", Ui.Run(Function() Ui.Forms.cls_dTbl_FileInfo.cnv_GPS_LatitudeSeconds))
+        Assert.Equal("DCP Camera", table.Select("FileName_wo_Path = 'f.jpg'")(0)("Exif_Make"))
 
         Dim a = table.Select("FileName_wo_Path = 'a.jpg'")(0)
         Assert.Equal("DCP Camera", a("Exif_Make"))

@@ -26,6 +26,12 @@ Public Class ViewTests
         Assert.Equal(6, Split(File.ReadAllText(Path.Combine(second, "FileInf2.bin")), "<FileName_wo_Path>").Length - 1)
         Ui.OpenFolder(folder)
         Assert.Equal({"a.jpg", "b.jpg", "c.jpg", "d.png"}, Ui.Paths())
+        ' An unreadable cache is read again from the folder.
+        File.WriteAllText(Path.Combine(second, "FileInf2.bin"), "<broken")
+        Ui.OpenFolder(second)
+        Assert.Equal(6, Ui.Paths().Count)
+        Assert.Equal(6, Split(File.ReadAllText(Path.Combine(second, "FileInf2.bin")), "<FileName_wo_Path>").Length - 1)
+        Ui.OpenFolder(folder)
 
         Ui.SelectRow(2)
         Assert.Equal("c.jpg", Ui.Cell(main.dgv_View, 1, 0))
