@@ -34,6 +34,9 @@ Public Class cls_Print : Inherits frm_Main
     Dim pictPerPage As Integer
     Dim cntToPrint As Integer
     Dim cntPrinted As Integer
+    ' The resource property makes a new picture on each read, so the empty cells share this one,
+    ' which the paper count tells apart.
+    Dim bmp_Dummy_White As Bitmap = My.Resources.Dummy_White
     Dim PrintGrid As Grid
     Dim colWidth As Double = 0
     Dim rowHeight As Double = 0
@@ -224,7 +227,7 @@ Public Class cls_Print : Inherits frm_Main
         '--------------------------------------------------------------------------
         For i As Integer = 0 To frm_Main.dgv_Print.RowCount - 1
             For j As Integer = 0 To frm_Main.dgv_Print.ColumnCount - 1
-                frm_Main.dgv_Print(j, i).Value = My.Resources.Dummy_White
+                frm_Main.dgv_Print(j, i).Value = bmp_Dummy_White
             Next
         Next
     End Sub
@@ -310,7 +313,7 @@ Public Class cls_Print : Inherits frm_Main
             Dim cntPict As Integer = 0
             For i As Integer = 0 To frm_Main.dgv_Print.RowCount - 1
                 For j As Integer = 0 To frm_Main.dgv_Print.ColumnCount - 1
-                    If frm_Main.dgv_Print(j, i).Value IsNot My.Resources.Dummy_White Then
+                    If frm_Main.dgv_Print(j, i).Value IsNot bmp_Dummy_White Then
                         cntPict += 1
                     End If
                 Next
@@ -320,7 +323,7 @@ Public Class cls_Print : Inherits frm_Main
                 frm_Main.lbl_Msg_Bottom_2.Text = ""
             Else
                 frm_Main.lbl_Msg_Bottom_1.Text = cntPict.ToString & " 個の画像が貼り付けられています。"
-                frm_Main.lbl_Msg_Bottom_2.Text = "印刷には " & Format(Math.Ceiling(cntToPrint / pictPerPage), "0") & " 枚の用紙が必要です。用紙は「縦置き」にセットしてください。"
+                frm_Main.lbl_Msg_Bottom_2.Text = "印刷には " & Format(Math.Ceiling(cntPict / pictPerPage), "0") & " 枚の用紙が必要です。用紙は「縦置き」にセットしてください。"
                 frm_Main.ToolTip1.SetToolTip(frm_Main.btn_Print_Printer, frm_Main.lbl_Msg_Bottom_1.Text & vbCr & frm_Main.lbl_Msg_Bottom_2.Text)
             End If
         End If
@@ -361,8 +364,8 @@ Public Class cls_Print : Inherits frm_Main
                     is_Use_PDialog = True
                     prc_Show_PrintDialog()
                     is_Use_PDialog = use_PDialog
+                    ' prc_Show_PrintDialog has already told the user of a cancel.
                     If is_Cancel_Print Then
-                        cls_Common.prc_Msg_Info("印刷がキャンセルされました。")
                         prc_Post_Process()
                         ' SuspendLayout was called above, so this early exit must resume layout
                         ' itself.
@@ -398,13 +401,14 @@ Public Class cls_Print : Inherits frm_Main
                     frm_Main.workBitmap.RotateFlip(System.Drawing.RotateFlipType.Rotate180FlipNone)
                     frm_Main.dgv_Print(int_PrintCol, int_PrintRow).Value = frm_Main.workBitmap
                 Case "Remove"
-                    frm_Main.dgv_Print(int_PrintCol, int_PrintRow).Value = My.Resources.Dummy_White
+                    frm_Main.dgv_Print(int_PrintCol, int_PrintRow).Value = bmp_Dummy_White
             End Select
             frm_Main.ResumeLayout()
             frm_Main.Refresh()
 
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show("クリックされた行=" & int_PrintRow & ", 列=" & int_PrintCol)
+            frm_Main.ResumeLayout()
+            System.Windows.Forms.MessageBox.Show(ex.Message & vbCr & "クリックされた行=" & int_PrintRow & ", 列=" & int_PrintCol)
         End Try
 
     End Sub
@@ -847,16 +851,27 @@ Public Class cls_Print : Inherits frm_Main
         Dim data As New DataObject
         Dim workBitmap As Bitmap
         Dim workBIstr As BitmapImage = Nothing
+        ' One picture of the sheet: each cell's image is drawn into its place, as the cell zooms it.
+        Dim sheet As New Bitmap(frm_Main.dgv_Print.Width, frm_Main.dgv_Print.Height)
+        Dim g As Graphics = Graphics.FromImage(sheet)
+        Dim rect As Rectangle
+        Dim scale As Double
 
         With frm_Main
+            g.Clear(Color.White)
             For row As Integer = 0 To .dgv_Print.RowCount - 1
                 For col As Integer = 0 To .dgv_Print.ColumnCount - 1
                     workBitmap = .dgv_Print(col, row).Value
-                    workBIstr = cls_Common.fnc_Bitmap2BitmapImage(workBitmap)
-                    data.SetImage(workBIstr)
+                    rect = .dgv_Print.GetCellDisplayRectangle(col, row, False)
+                    scale = Math.Min(rect.Width / workBitmap.Width, rect.Height / workBitmap.Height)
+                    g.DrawImage(workBitmap, CSng(rect.X + (rect.Width - workBitmap.Width * scale) / 2), CSng(rect.Y + (rect.Height - workBitmap.Height * scale) / 2),
+                                CSng(workBitmap.Width * scale), CSng(workBitmap.Height * scale))
                 Next
             Next
         End With
+        g.Dispose()
+        workBIstr = cls_Common.fnc_Bitmap2BitmapImage(sheet)
+        data.SetImage(workBIstr)
 
         System.Windows.Forms.Clipboard.SetDataObject(data, True)
         cls_Common.prc_Msg_Info("クリップボードにコピーしました。")

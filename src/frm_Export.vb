@@ -294,38 +294,42 @@ Public Class frm_Export
         ' WriteEndDocument.
         xmlWtr.WriteStartElement("DigiCamPartner_2_by_Bravelor")
 
-        For idxRow = 0 To dgv_Export.RowCount - 1
+        Try
+            For idxRow = 0 To dgv_Export.RowCount - 1
 
-            ' Must run before fnc_CreateNode, which writes whatever Col_0 to Col_30 hold at that
-            ' moment.
-            prc_XML_Set_Col_Value()
+                ' Must run before fnc_CreateNode, which writes whatever Col_0 to Col_30 hold at that
+                ' moment.
+                prc_XML_Set_Col_Value()
 
-            ' スタートタグの出力
-            xmlWtr.WriteStartElement("File")
+                ' スタートタグの出力
+                xmlWtr.WriteStartElement("File")
 
-            ' The 31 values are passed in column order. Each becomes a child element named after
-            ' that column.
-            Call fnc_CreateNode(Col_0, Col_1, Col_2, Col_3, Col_4,
-                            Col_5, Col_6, Col_7, Col_8, Col_9,
-                            Col_10, Col_11, Col_12, Col_13, Col_14,
-                            Col_15, Col_16, Col_17, Col_18, Col_19,
-                            Col_20, Col_21, Col_22, Col_23, Col_24,
-                            Col_25, Col_26, Col_27, Col_28, Col_29,
-                            Col_30, xmlWtr)
+                ' The 31 values are passed in column order. Each becomes a child element named after
+                ' that column.
+                Call fnc_CreateNode(Col_0, Col_1, Col_2, Col_3, Col_4,
+                                Col_5, Col_6, Col_7, Col_8, Col_9,
+                                Col_10, Col_11, Col_12, Col_13, Col_14,
+                                Col_15, Col_16, Col_17, Col_18, Col_19,
+                                Col_20, Col_21, Col_22, Col_23, Col_24,
+                                Col_25, Col_26, Col_27, Col_28, Col_29,
+                                Col_30, xmlWtr)
 
-            ' エンドタグの出力
+                ' エンドタグの出力
+                xmlWtr.WriteEndElement()
+
+            Next
+
+            ' Closes the root element. WriteEndDocument then ends the document.
             xmlWtr.WriteEndElement()
+            xmlWtr.WriteEndDocument()
 
-        Next
-
-        ' Closes the root element. WriteEndDocument then ends the document.
-        xmlWtr.WriteEndElement()
-        xmlWtr.WriteEndDocument()
-
-        ' ファイルにフラッシュしてから閉じる
-        xmlWtr.Flush()
-        ' Close also closes the file. Until then, another program cannot open it.
-        xmlWtr.Close()
+            ' ファイルにフラッシュしてから閉じる
+            xmlWtr.Flush()
+        Finally
+            ' Close also closes the file, after a failed row too. Until then, another program
+            ' cannot open it.
+            xmlWtr.Close()
+        End Try
 
     End Sub
 
@@ -680,9 +684,8 @@ Public Class frm_Export
         TextFile.WriteLine("<meta http-equiv=""Content-Language"" ")
         TextFile.WriteLine("content=""ja"">")
         TextFile.WriteLine("<meta http-equiv=""Content-Type"" ")
-
-        TextFile.WriteLine("<meta name=""author"" content=""青葉工房 (bravelor)"" ")
         TextFile.WriteLine("content=""text/html;charset=UTF-8"">")
+        TextFile.WriteLine("<meta name=""author"" content=""青葉工房 (bravelor)"">")
         TextFile.WriteLine("<title>DCP2 (DigiCamPartner 2) by 青葉工房（Bravelor）</title>")
         TextFile.WriteLine("</head>")
         TextFile.WriteLine("<body>")

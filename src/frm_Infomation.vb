@@ -438,6 +438,7 @@ Public Class frm_Infomation
         Call prc_Get_Drive_Info()
 
         ' 開放処理
+        oManagementCollection.Dispose()
         oSearcher = Nothing
         oManagementCollection = Nothing
         oManagement = Nothing
@@ -490,7 +491,8 @@ Public Class frm_Infomation
     '-----------------------------------------------------------------------------------------------+
     Private Sub prc_Get_Screen_Resolution()
 
-        Dim screens As Screen() = Screen.AllScreens
+        ' The primary screen is put first, so screens(1) and (2) are the others.
+        Dim screens As Screen() = Screen.AllScreens.OrderByDescending(Function(s) s.Primary).ToArray()
 
         ' メインモニター
         primaryWidth = Screen.PrimaryScreen.Bounds.Width
@@ -604,6 +606,7 @@ Public Class frm_Infomation
                 dgv_Hardware.Item(1, 8 + i).Value = "(" + test02 + ")" + "   " + driveType + "   [" & loDisk.Properties("VolumeName").Value & "]" _
                                                     & "   容量=" & driveSize & "   空き容量=" & driveFreeSpace
             End If
+            loDisk.Dispose()
 
         Next
 

@@ -83,14 +83,15 @@ Public Class frm_LiveUpdate
         '   Version.txt を読み込む
         '-----------------------------------------------------------------------------------------
         StreamReader_Text = New StreamReader(cls_Common.str_Install_Path & "\Version.txt", Encoding.Default)
-        str_Server_Version = StreamReader_Text.ReadToEnd()
+        str_Server_Version = StreamReader_Text.ReadToEnd().Trim()
         StreamReader_Text.Close()
         File.Delete(cls_Common.str_Install_Path & "\Version.txt")
 
         '-----------------------------------------------------------------------------------------
         '   現在のバージョンとサーバーからのバージョン情報を比較する
         '-----------------------------------------------------------------------------------------
-        If str_Server_Version > str_PC_Version Then
+        ' The versions are compared number by number, not as text.
+        If New Version(str_Server_Version) > New Version(str_PC_Version) Then
             is_New_Version_Exist = True
         Else
             is_New_Version_Exist = False
@@ -196,7 +197,7 @@ Public Class frm_LiveUpdate
                         is_Connected_Yes = True
                     End If
                 Else
-                    is_Connected_Yes = True
+                    is_Connected_Yes = False
                     Exit Do
                 End If
 

@@ -23,12 +23,13 @@ Public Class frm_Settings
     End Sub
 
     ''' <summary>
-    ''' Both radio buttons raise this event on a switch, so it runs twice. Each time the branch
-    ''' follows rbt_StartImage_Auto.Checked.
+    ''' Both radio buttons raise this event on a switch; only the button that became checked is
+    ''' handled, so the file dialog opens once per switch. The branch follows
+    ''' rbt_StartImage_Auto.Checked.
     ''' </summary>
     Private Sub rbt_StartImage_Manual_CheckedChanged(sender As Object, e As EventArgs) Handles rbt_StartImage_Manual.CheckedChanged, rbt_StartImage_Auto.CheckedChanged
         ' While the main form's flag is set, neither the preview nor str_Start_Image changes.
-        If frm_Main.is_Ignore_Event = True Then Exit Sub
+        If frm_Main.is_Ignore_Event = True OrElse Not CType(sender, RadioButton).Checked Then Exit Sub
         If rbt_StartImage_Auto.Checked Then
             pct_StartImage.BackgroundImage = My.Resources.StartImage_01
             str_Start_Image = "Auto"
@@ -54,9 +55,6 @@ Public Class frm_Settings
                 pct_StartImage.BackgroundImage = Nothing
                 pct_StartImage.BackgroundImage = frm_Main.fnc_Get_Image_from_File(str_imageFileName)
             End If
-            ' Setting the flag makes the second of the two CheckedChanged calls exit at the check
-            ' above, so the file dialog opens once per switch.
-            frm_Main.is_Ignore_Event = True
         End If
     End Sub
 

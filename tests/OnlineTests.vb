@@ -44,7 +44,8 @@ Public Class OnlineTests
     Public Sub TheSameVersion_IsUpToDate()
         Ui.Start()
         InstallFolder()
-        Dim site = Ui.StartStandIn("UpdateSite", Ui.ProxyPort.ToString(), Ui.Forms.cls_Common.str_App_Version, "none")
+        ' The version file ends with a line break.
+        Dim site = Ui.StartStandIn("UpdateSite", Ui.ProxyPort.ToString(), Ui.Forms.cls_Common.str_App_Version & vbCrLf, "none")
         Try
             Assert.Equal("最新版（Ver. " & Ui.Forms.cls_Common.str_App_Version & "）をお使いです。" & vbCr & "アップデートする必要はありません。|False", OpenLiveUpdate())
         Finally
@@ -56,9 +57,9 @@ Public Class OnlineTests
     Public Sub WithoutTheServer_ItAsksToRetry_AndAFailedDownloadOpensTheMailForm()
         Ui.Start()
         Dim folder As String = InstallFolder()
+        ' Declining the retry ends the check; no version is asked for.
         OpenLiveUpdate()
-        Assert.StartsWith("インターネットに接続されていないか", Ui.Messages(0))
-        Assert.StartsWith("サーバーからバージョン情報を取得できませんでした。", Ui.Messages(1))
+        Assert.StartsWith("インターネットに接続されていないか", Ui.Messages.Single())
 
         Dim mailForm As Boolean = False
         Ui.WhenShown(Of frm_SendMail)(Sub(f)

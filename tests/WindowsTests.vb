@@ -15,7 +15,12 @@ Public Class WindowsTests
         Ui.Start()
         Ui.FileToOpen = Path.Combine(Ui.Home, "start.jpg")
         Pictures.WriteJpeg(Ui.FileToOpen, 64, 48)
+        Dim afterAuto As String = Nothing
         Ui.WhenShown(Of frm_Settings)(Sub(f)
+                                          ' Manual, back to Auto, then Manual again, each taken.
+                                          f.rbt_StartImage_Manual.Checked = True
+                                          f.rbt_StartImage_Auto.Checked = True
+                                          afterAuto = f.str_Start_Image
                                           ' A refused save leaves the window working: the start image is still picked.
                                           f.txt_Resize_Ratio.Text = "150"
                                           f.btn_Save.PerformClick()
@@ -28,6 +33,7 @@ Public Class WindowsTests
                                       End Sub)
         Ui.Click(Ui.Main.btn_Settings)
         Assert.Equal("縮小率を 99% 以下にしてください。", Ui.Messages.Single())
+        Assert.Equal("Auto", afterAuto)
         Assert.Equal(Ui.FileToOpen, RegistryValue("Start_Image"))
         Assert.Equal(40, RegistryValue("Resize_Ratio"))
         Assert.Equal("No", RegistryValue("Desktop_Shortcut"))
