@@ -7,7 +7,6 @@ Public Class cls_Rename
     Public int_Rename_Cnt As Integer
     Dim newFileName As String = ""
     Public is_TimeStamp_OK As Boolean
-    Dim ary_FileName() As String
     '----------------------------------------------------------------------------------------------------
     ' リネームオプションの説明
     '----------------------------------------------------------------------------------------------------
@@ -67,26 +66,6 @@ Public Class cls_Rename
                     .txt_Rename_Input_1.Focus()
             End Select
         End With
-    End Sub
-
-    '----------------------------------------------------------------------------------------------------
-    '  プレビュー画面で処理対象とするファイル名の配列を作成
-    '----------------------------------------------------------------------------------------------------
-    Private Sub prc_Store_aryFileName()
-
-        ' A RowCount of 0 gives an empty array. Array.Sort uses culture-aware string comparison,
-        ' and the array is rebuilt on every call.
-        ReDim ary_FileName(frm_Main.dgv_Thumbnail.RowCount - 1)
-        For i = 0 To frm_Main.dgv_Thumbnail.RowCount - 1
-
-            ' ファイル名を格納しておく
-            ary_FileName(i) = frm_Main.dgv_Thumbnail(2, i).Value
-
-        Next i
-
-        '昇順に並べ替え
-        Array.Sort(ary_FileName)
-
     End Sub
 
     '----------------------------------------------------------------------------------------------------

@@ -1171,11 +1171,9 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
         ' ↑左の分を整数部、右の秒を小数部とする
         Dim strWork1 As String = ""
         Dim int_小数点 As Integer = 0
-        Dim int_文字数 As Integer = 0
         strWork1 = str_GPS_LatitudeMinutes
         If strWork1.Contains(".") Then
             int_小数点 = strWork1.IndexOf(".")
-            int_文字数 = strWork1.Length
             cnv_GPS_LatitudeMinutes = CSng(strWork1.Substring(0, int_小数点)).ToString
             ' The fraction of a minute, multiplied by 60, gives the seconds. For example, "18.52"
             ' gives minutes "18" and seconds "31.2", "18.5" seconds "30". When the string has no
@@ -1186,7 +1184,6 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
         strWork1 = str_GPS_LongitudeMinutes
         If strWork1.Contains(".") Then
             int_小数点 = strWork1.IndexOf(".")
-            int_文字数 = strWork1.Length
             cnv_GPS_LongitudeMinutes = CSng(strWork1.Substring(0, int_小数点)).ToString
             cnv_GPS_LongitudeSeconds = (Val("0" & strWork1.Substring(int_小数点)) * 60).ToString
         End If
