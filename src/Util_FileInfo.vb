@@ -21,7 +21,7 @@ Public Class Util_FileInfo
     Private _Exif_Xresolution As String
     Private _Exif_YResolution As String
     Private _Exif_OriginalDate As String
-    Private _Exit_ImageOrientation As String
+    Private _Exif_ImageOrientation As String
     Private _Exif_Version As String
     Private _Exif_ImageWidth As String
     Private _Exif_ImageHeight As String
@@ -110,10 +110,10 @@ Public Class Util_FileInfo
         Get
             ' The public name Exit_ImageOrientation is part of this class's interface. Renaming it
             ' requires changing every caller that reads or writes it.
-            Return _Exit_ImageOrientation
+            Return _Exif_ImageOrientation
         End Get
         Set(ByVal value As String)
-            _Exit_ImageOrientation = value
+            _Exif_ImageOrientation = value
         End Set
     End Property
     '////////////////////////////////////////////////////////////////////'

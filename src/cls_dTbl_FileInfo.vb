@@ -445,7 +445,7 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
                                 'Do nothing
                             Else
                                 prc_Get_Exif_Info()
-                                prc_Get_Exif_Verion_Info()
+                                prc_Get_Exif_Version_Info()
                                 prc_Get_Exif_GPS()
                             End If
                         Catch ex As Exception
@@ -682,8 +682,8 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
                 ' swapped for "*". A plain "=" compares literally, so "*" is not a wildcard here.
                 ' The same replacement must be used when the row is stored. Two names that differ
                 ' only by ' versus * match the same row.
-                Dim str_FN_RePlfcd = frm_Main.str_FileName_wo_Path.Replace("'", "*")
-                str_Select_Cond = "FileName_wo_Path_Replaced = '" & str_FN_RePlfcd & "'"
+                Dim str_FileName_wo_Path_Replaced = frm_Main.str_FileName_wo_Path.Replace("'", "*")
+                str_Select_Cond = "FileName_wo_Path_Replaced = '" & str_FileName_wo_Path_Replaced & "'"
                 aryRows = dTbl_FileInfo.Select(str_Select_Cond)
                 If aryRows.Length = 0 _
                 Or aryRows Is Nothing _
@@ -714,7 +714,7 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
                                     'Do nothing
                                 Else
                                     prc_Get_Exif_Info()
-                                    prc_Get_Exif_Verion_Info()
+                                    prc_Get_Exif_Version_Info()
                                     prc_Get_Exif_GPS()
                                 End If
                             Catch ex As Exception
@@ -1076,24 +1076,24 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
     ''' <summary>
     ''' ExifVer
     ''' </summary>
-    Public Sub prc_Get_Exif_Verion_Info()
+    Public Sub prc_Get_Exif_Version_Info()
         For Each pi In myBitmap.PropertyItems
             Select Case pi.Id.ToString
                 ' 36864 is the ExifVersion tag. The loop stops at the first match.
                 Case "36864"
                     If pi.Type = 2 Then
-                        Dim strExitVer As String
-                        strExitVer = Encoding.ASCII.GetString(pi.Value)
+                        Dim strExifVer As String
+                        strExifVer = Encoding.ASCII.GetString(pi.Value)
 
-                        strExitVer = strExitVer.Trim(Chr(0))
+                        strExifVer = strExifVer.Trim(Chr(0))
                     End If
                     Select Case pi.Id.ToString
                         Case "36864"
                             Dim pi2 As PropertyItem = myBitmap.GetPropertyItem(36864)
-                            Dim sss As String = New UTF8Encoding().GetString(pi2.Value)
+                            Dim strExifVerDigits As String = New UTF8Encoding().GetString(pi2.Value)
                             ' The tag holds four ASCII digits. For example, "0230" gives 230/100,
                             ' formatted as "02.30".
-                            str_Exif_Version = Format(CInt(sss) / 100, "00.00")
+                            str_Exif_Version = Format(CInt(strExifVerDigits) / 100, "00.00")
                             Exit For
                     End Select
             End Select
@@ -1151,13 +1151,13 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
     End Sub
 #End Region
 
-#Region "prc_ASCtoStr(byte[])"
+#Region "ASCtoStr(Byte())"
     ''' <summary>
     ''' NUL bytes are dropped and every other byte becomes Chr(bt). For example, {78, 0} gives "N".
     ''' </summary>
-    Public Function ASCtoStr(ByVal aaa As Byte()) As String
+    Public Function ASCtoStr(ByVal prm_Bytes As Byte()) As String
         Dim Str As String = ""
-        For Each bt As Byte In aaa
+        For Each bt As Byte In prm_Bytes
             If bt <> 0 Then
                 Str &= Chr(bt)
             End If
