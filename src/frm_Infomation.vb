@@ -20,7 +20,7 @@ Public Class frm_Infomation
     '-----------------------------------------------------------------------------------------------+
     ' フォームの初期化
     '-----------------------------------------------------------------------------------------------+
-    Private Sub frm_VersionInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_Infomation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' 表示メッセージを読み込み
         Call prc_Get_App_Info()
@@ -557,11 +557,11 @@ Public Class frm_Infomation
             '   メディア状態
 
             ' ディスク名
-            Dim test01 As String = aryDriveLetter(i)
-            Dim test02 As String = test01.Replace("\", "")
+            Dim str_DriveLetter As String = aryDriveLetter(i)
+            Dim str_DeviceID As String = str_DriveLetter.Replace("\", "")
             ' Win32_LogicalDisk DeviceID has the form "C:", so the trailing backslash from
             ' GetLogicalDrives is removed first.
-            Dim loDisk As New Management.ManagementObject("Win32_LogicalDisk.DeviceID=""" + test02 + """")
+            Dim loDisk As New Management.ManagementObject("Win32_LogicalDisk.DeviceID=""" + str_DeviceID + """")
 
             loDisk.Get()
 
@@ -601,9 +601,9 @@ Public Class frm_Infomation
             'フォーマット、ボリューム名
             If driveSize = "00MB" Then
                 'CDROMドライブ、リムーバブルドライブなどの場合
-                dgv_Hardware.Item(1, 8 + i).Value = "(" + test02 + ")" + "   " + driveType + "  (no media)"
+                dgv_Hardware.Item(1, 8 + i).Value = "(" + str_DeviceID + ")" + "   " + driveType + "  (no media)"
             Else
-                dgv_Hardware.Item(1, 8 + i).Value = "(" + test02 + ")" + "   " + driveType + "   [" & loDisk.Properties("VolumeName").Value & "]" _
+                dgv_Hardware.Item(1, 8 + i).Value = "(" + str_DeviceID + ")" + "   " + driveType + "   [" & loDisk.Properties("VolumeName").Value & "]" _
                                                     & "   容量=" & driveSize & "   空き容量=" & driveFreeSpace
             End If
             loDisk.Dispose()

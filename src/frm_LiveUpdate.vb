@@ -23,7 +23,7 @@ Public Class frm_LiveUpdate
     ' ==============================================================================================================
     '   フォームロード
     ' ==============================================================================================================
-    Private Sub frm_Update_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_LiveUpdate_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         '==============================================================
         '   インターネット接続されているか確認
@@ -238,19 +238,19 @@ Public Class frm_LiveUpdate
     ' ==============================================================================================================
     '   ボタンの色を制御
     ' ==============================================================================================================
-    Private Sub btn_Run_Update_MouseEnter(sender As Object, e As EventArgs) Handles btn_Execute_Update.MouseEnter
+    Private Sub btn_Execute_Update_MouseEnter(sender As Object, e As EventArgs) Handles btn_Execute_Update.MouseEnter
         btn_Execute_Update.BackColor = frm_Main.color_MouseEnter
     End Sub
 
-    Private Sub btn_Run_Update_MouseLeave(sender As Object, e As EventArgs) Handles btn_Execute_Update.MouseLeave
+    Private Sub btn_Execute_Update_MouseLeave(sender As Object, e As EventArgs) Handles btn_Execute_Update.MouseLeave
         btn_Execute_Update.BackColor = frm_Main.color_MouseLeave
     End Sub
 
-    Private Sub btn_Cancel_MouseEnter(sender As Object, e As EventArgs) Handles btn_Quit.MouseEnter
+    Private Sub btn_Quit_MouseEnter(sender As Object, e As EventArgs) Handles btn_Quit.MouseEnter
         btn_Quit.BackColor = frm_Main.color_MouseEnter
     End Sub
 
-    Private Sub btn_Cancel_MouseLeave(sender As Object, e As EventArgs) Handles btn_Quit.MouseLeave
+    Private Sub btn_Quit_MouseLeave(sender As Object, e As EventArgs) Handles btn_Quit.MouseLeave
         btn_Quit.BackColor = frm_Main.color_MouseLeave
     End Sub
 

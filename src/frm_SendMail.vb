@@ -263,7 +263,7 @@ Public Class frm_SendMail
 
   End Sub
 
-  Private Sub txt_Domain_2_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_Address_2_B.KeyPress
+  Private Sub txt_Address_2_B_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_Address_2_B.KeyPress
 
     If e.KeyChar = " " Then
       e.Handled = True
