@@ -403,8 +403,8 @@ Public Class cls_Common
             .btn_Rename_Execute.Enabled = False
 
             .dgv_Print.Visible = False
-            .cmb_Print_Pict_Row.Text = CStr(4)
-            .cmb_Print_Pict_Column.Text = CStr(2)
+            .cmb_Print_Pict_Row.Text = "4"
+            .cmb_Print_Pict_Column.Text = "2"
             .rbt_Print_Select_Thumbnail.Checked = True
             .btn_Print_File.Visible = False
             .btn_Print_Copy.Visible = False

@@ -723,9 +723,9 @@ Public Class cls_Print : Inherits frm_Main
                     workBitmap = frm_Main.dgv_Print(col, row).Value
                 End If
 
-                Dim workBIstr As BitmapImage = cls_Common.fnc_Bitmap2BitmapImage(workBitmap)
+                Dim workBitmapImage As BitmapImage = cls_Common.fnc_Bitmap2BitmapImage(workBitmap)
 
-                workImage.Source = workBIstr
+                workImage.Source = workBitmapImage
                 Grid.SetRow(workImage, row)
                 Grid.SetColumn(workImage, col)
 
@@ -850,7 +850,7 @@ Public Class cls_Print : Inherits frm_Main
 
         Dim data As New DataObject
         Dim workBitmap As Bitmap
-        Dim workBIstr As BitmapImage = Nothing
+        Dim workBitmapImage As BitmapImage = Nothing
         ' One picture of the sheet: each cell's image is drawn into its place, as the cell zooms it.
         Dim sheet As New Bitmap(frm_Main.dgv_Print.Width, frm_Main.dgv_Print.Height)
         Dim g As Graphics = Graphics.FromImage(sheet)
@@ -870,8 +870,8 @@ Public Class cls_Print : Inherits frm_Main
             Next
         End With
         g.Dispose()
-        workBIstr = cls_Common.fnc_Bitmap2BitmapImage(sheet)
-        data.SetImage(workBIstr)
+        workBitmapImage = cls_Common.fnc_Bitmap2BitmapImage(sheet)
+        data.SetImage(workBitmapImage)
 
         System.Windows.Forms.Clipboard.SetDataObject(data, True)
         cls_Common.prc_Msg_Info("クリップボードにコピーしました。")

@@ -391,7 +391,7 @@ Public Class cls_Resize
         ' When is_Error_Exist is already set, the encoder frame is not added and no file is
         ' written.
         If frm_Main.is_Error_Exist = False Then
-            myEncoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(myBitmapImage, System.Windows.Media.Imaging.BitmapSource)))
+            myEncoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(myBitmapImage))
 
             Dim myResize_txt As String = ""
             Select Case str_Resize_type

@@ -176,18 +176,18 @@ Public Class cls_View
                     .dgv_View(1, 14).Value = ""
                 Else
                     If .dgv_FileInfo(6, .int_Selected_Row).Value <> "" Then
-                        Dim i_temp As Integer = .dgv_FileInfo(6, .int_Selected_Row).Value
+                        Dim int_Orientation As Integer = .dgv_FileInfo(6, .int_Selected_Row).Value
                         ' Only orientation codes 1, 3, 6 and 8 get a rotation label. Every other
                         ' code shows blank.
-                        Select Case i_temp
+                        Select Case int_Orientation
                             Case 1
-                                .dgv_View(1, 14).Value = "[" & i_temp.ToString & "]  0°"
+                                .dgv_View(1, 14).Value = "[" & int_Orientation.ToString & "]  0°"
                             Case 8
-                                .dgv_View(1, 14).Value = "[" & i_temp.ToString & "] 左 90°"
+                                .dgv_View(1, 14).Value = "[" & int_Orientation.ToString & "] 左 90°"
                             Case 3
-                                .dgv_View(1, 14).Value = "[" & i_temp.ToString & "] 180°"
+                                .dgv_View(1, 14).Value = "[" & int_Orientation.ToString & "] 180°"
                             Case 6
-                                .dgv_View(1, 14).Value = "[" & i_temp.ToString & "] 右 90°"
+                                .dgv_View(1, 14).Value = "[" & int_Orientation.ToString & "] 右 90°"
                             Case Else
                                 .dgv_View(1, 14).Value = ""
                         End Select
@@ -199,8 +199,7 @@ Public Class cls_View
                 Dim date_get As Date
                 ' A value that parses is stored as a Date, so the grid formats it. Otherwise the
                 ' raw text is shown unchanged.
-                Dim b_date As Boolean = Date.TryParse(.dgv_FileInfo(5, .int_Selected_Row).Value, date_get)
-                If b_date Then
+                If Date.TryParse(.dgv_FileInfo(5, .int_Selected_Row).Value, date_get) Then
                     .dgv_View(1, 15).Value = date_get
                 Else
                     .dgv_View(1, 15).Value = .dgv_FileInfo(5, .int_Selected_Row).Value
