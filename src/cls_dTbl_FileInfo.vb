@@ -561,8 +561,7 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
             ' prc_04_Renew_FileInfo_Add, or existing files are not found and get added again.
             dRow("FileName_wo_Path_Replaced") = frm_Main.str_FileName_wo_Path.Replace("'", "*")
 
-            Dim bln_CheckBox As Boolean = True
-            dRow("CheckBox") = bln_CheckBox
+            dRow("CheckBox") = True
 #End Region
             ' Exif orientations 6 and 8 are 90-degree rotations, so width and height are swapped
             ' to give the displayed size. The Image_Width and Image_Height fields themselves keep
@@ -570,9 +569,8 @@ Public Class cls_dTbl_FileInfo : Inherits frm_Main
             If str_Exif_ImageOrientation = "6" _
             Or str_Exif_ImageOrientation = "8" Then
                 ' 縦横の入れ替え
-                Dim int_save As Integer = int_Image_Width
                 dRow("Image_Width") = int_Image_Height
-                dRow("Image_Height") = int_save
+                dRow("Image_Height") = int_Image_Width
             End If
         Catch ex As Exception
             frm_Main.int_Exception_Cnt += 1
