@@ -38,7 +38,6 @@ Public Class cls_Common
     Public int_CheckedCnt As Integer
 
     '   画像処理関係
-    Private int_Rotate_Index As Integer
     ''' <summary>
     ''' Sum of all turns in degrees since it was last reset. It can grow past 360 and is only
     ''' reduced in the undo routine.
@@ -629,15 +628,12 @@ Public Class cls_Common
             Case 0
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
                 int_Rotate_Angle += 90
-                int_Rotate_Index = 0
             Case 1
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate270FlipNone)
                 int_Rotate_Angle += 270
-                int_Rotate_Index = 1
             Case 2
                 My.Forms.frm_Main.workBitmap.RotateFlip(RotateFlipType.Rotate180FlipNone)
                 int_Rotate_Angle += 180
-                int_Rotate_Index = 2
         End Select
 
         My.Forms.frm_Main.is_Ignore_Event = True
