@@ -31,6 +31,7 @@ Public Class OnlineTests
             Assert.StartsWith("アップデートできます。", OpenLiveUpdate(click:=True))
         Finally
             site.Kill()
+            site.WaitForExit()
         End Try
         Assert.Equal("old program", File.ReadAllText(Path.Combine(folder, "DCP2_Old.exe")))
         Assert.False(File.Exists(Path.Combine(folder, "DCP2_New.exe")))
@@ -50,6 +51,7 @@ Public Class OnlineTests
             Assert.Equal("最新版（Ver. " & Ui.Forms.cls_Common.str_App_Version & "）をお使いです。" & vbCr & "アップデートする必要はありません。|False", OpenLiveUpdate())
         Finally
             site.Kill()
+            site.WaitForExit()
         End Try
     End Sub
 
@@ -71,6 +73,7 @@ Public Class OnlineTests
             OpenLiveUpdate(click:=True)
         Finally
             site.Kill()
+            site.WaitForExit()
         End Try
         Assert.StartsWith("最新版をダウンロードできませんでした。", Ui.Messages.Last())
         Assert.True(mailForm)

@@ -14,6 +14,8 @@ Module UpdateSite
             Environment.Exit(2)
         End If
         Dim listener As New TcpListener(IPAddress.Loopback, CInt(args(0)))
+        ' The port is taken again at once, though connections of the last run may still linger on it.
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
         Console.WriteLine("update site on 127.0.0.1:" & args(0) & ", version " & args(1))
         Do
